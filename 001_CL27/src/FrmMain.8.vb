@@ -173,7 +173,7 @@ Partial Public Class frmMain
             'tab Current Value
             For Each r As System.Windows.Forms.DataGridViewRow In dgvRecps.Rows
                 ' Row index is passed as the 0-based recipe index.
-                r.Cells(0).Value = dataCfg.Formula2Recp(r.Index) 'RecepList
+                r.Cells(0).Value = dataCfg.Tels(r.Index) 'RecepList
             Next
 
             'Ai 01

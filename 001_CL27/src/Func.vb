@@ -680,7 +680,7 @@ Public Class Func
         Next
         StrToHex = StrToHex.PadRight(numOfStr * 2, CType("0", Char))
     End Function
-    Public Shared Function Split(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As String
+    Private Shared Function Split(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As String
         Return hexValue.Substring(Start * 2, Length * 2)
     End Function
     ''' <summary>

@@ -340,6 +340,12 @@ Public Class clsAi
         End Get
     End Property
 
+    Default Public ReadOnly Property Item(ByVal Index As Integer) As clsAlarm
+        Get
+            Return Alarm(Index)
+        End Get
+    End Property
+
     ''' <summary>
     ''' The hysteresis limit is the full width of the scale. For example, a scale of 0 to 100 or 100
     ''' to 0 gives 100, and equal ends give 0.

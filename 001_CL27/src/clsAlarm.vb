@@ -217,7 +217,16 @@ Public Class clsAlarm
         End Get
     End Property
 
-    Public Property HysterHi(ByVal HysMode As enmHysMode) As Single
+    Default Public Property Item(ByVal HysMode As enmHysMode) As Single
+        Get
+            Return HysterHi(HysMode)
+        End Get
+        Set(ByVal value As Single)
+            HysterHi(HysMode) = value
+        End Set
+    End Property
+
+    Public Property HysterHi(Optional ByVal HysMode As enmHysMode = enmHysMode.Direct) As Single
         Get
             Select Case HysMode
                 Case enmHysMode.Direct
@@ -276,7 +285,7 @@ Public Class clsAlarm
     End Property
 
 
-    Public Property HysterLow(ByVal HysMode As enmHysMode) As Single
+    Public Property HysterLow(Optional ByVal HysMode As enmHysMode = enmHysMode.Direct) As Single
         Get
             Select Case HysMode
                 Case enmHysMode.Direct

@@ -17,7 +17,7 @@ Public Class clsDataCfgV2_0_0
     ''' </summary>
     Dim xtw1 As Xml.XmlTextWriter
     Dim xmlDoc As Xml.XmlDocument
-    Shared s_Model As String
+    Shared s_Model As String = "CL27"
 
     Public Shared ReadOnly UsbKey As String = "YOUR_USB_KEY"
 
@@ -212,6 +212,92 @@ Public Class clsDataCfgV2_0_0
     End Sub
 #End Region
 
+#Region "Constructor"
+    ''' <summary>
+    ''' A blank configuration: 4 Ai, 2 Di, the 7 upload day lists, the 7 record windows, 24
+    ''' appointment times and 16 telephones, every time on 1 Jan 2009 (the form's pickers accept
+    ''' no other date).
+    ''' </summary>
+    Public Sub New()
+        Dim dtBase As Date = #1/1/2009#
+        f_Cul = New CultureInfo("en-US")
+        xmlDoc = New Xml.XmlDocument
+        strErrTitle = "Error! - " & frmMain.ProgramName
+
+        m_Ais = New Collection
+        For i As Byte = 1 To 4
+            Dim oAi As New clsAi(i, Me)
+            m_Ais.Add(oAi, oAi.BaseName)
+        Next
+        m_Dis = New Collection
+        For i As Byte = 1 To 2
+            Dim oDi As New clsDi(i, Me)
+            m_Dis.Add(oDi, oDi.BaseName)
+        Next
+        m_DayLists = New Collection
+        For i As Byte = 1 To 7
+            Dim oDay As New clsDayList(i)
+            For Each oTime As clsTimeList In oDay.TimeLists
+                oTime.Time = dtBase
+            Next
+            m_DayLists.Add(oDay, oDay.BaseName)
+        Next
+        m_RecLists = New Collection
+        For i As Byte = 1 To 7
+            Dim oRec As New clsRecList(i)
+            oRec.StartTime = dtBase
+            oRec.StopTime = dtBase
+            m_RecLists.Add(oRec, oRec.BaseName)
+        Next
+        m_AppointLists = New Collection
+        For i As Byte = 1 To 24
+            Dim oTime As New clsTimeList(i)
+            oTime.Time = dtBase
+            m_AppointLists.Add(oTime, oTime.BaseName)
+        Next
+        ReDim m_AppointDays(6)
+        ReDim m_Tels(15)
+        For i As Integer = 0 To 15
+            m_Tels(i) = ""
+        Next
+
+        m_RemoteIP = New Byte() {0, 0, 0, 0}
+        m_LocalIP = New Byte() {0, 0, 0, 0}
+        m_GatewayIP = New Byte() {0, 0, 0, 0}
+        m_SubnetIP = New Byte() {0, 0, 0, 0}
+        m_PriDnsIP = New Byte() {0, 0, 0, 0}
+        m_SecDnsIP = New Byte() {0, 0, 0, 0}
+
+        m_HostName = ""
+        m_dialNumber = ""
+        m_Path = ""
+        m_LocalHost = ""
+        m_ModuleName = ""
+        m_Version = ""
+        m_SerialNumber = ""
+        m_DeviceName = ""
+        m_GroupName = ""
+        m_GroupKey = ""
+        m_TableName = ""
+        m_Relay1On = ""
+        m_Relay1Off = ""
+        m_Relay2On = ""
+        m_Relay2Off = ""
+        m_Monitor = ""
+        m_Upload = ""
+        m_SMSPassword = ""
+        m_LogFileServer = ""
+        m_AccessPointName = ""
+        m_UserName = ""
+        m_Password = ""
+
+        m_MaxUpload = 1
+        m_AvrgMeasure = 1
+        m_ContinuousTime = dtBase
+        m_RTC = dtBase
+    End Sub
+#End Region
+
 #Region "Funciton Load From File XML"
     ''' <summary>
     ''' "//" matches an element of that name at any depth, not only at the root.
@@ -298,6 +384,222 @@ Public Class clsDataCfgV2_0_0
     Private Function EditArr(ByRef arrEdit() As String, ByVal EditIndex As Integer, ByVal strEdit As String) As String()
         arrEdit(EditIndex) = strEdit
         Return arrEdit
+    End Function
+
+    ''' <summary>
+    ''' Reads back what SaveFileCfg writes. A file that is not ZALDEDOR XML, or whose HeaderFile
+    ''' names another model or file type, is refused with a status message. Scales are set before
+    ''' setpoints and setpoints before hysteresis, because each setter checks against the one
+    ''' before. On any failure the settings already read stay and False is returned.
+    ''' </summary>
+    Public Function OpenFileCfg(ByVal FileName As String) As Boolean
+        Dim cfg As clsDataCfgV2_0_0 = Me
+        Dim dtBase As Date = #1/1/2009#
+        Try
+            If LoadFileXML(FileName) = False Then Return False
+            '   Check config file type
+            If IsAvaliableTag("ZALDEDOR") = False Then
+                frmMain.ShowTssl("This file isn't Zaldedor File.")
+                Return False
+            End If
+            If ReadTag("ZALDEDOR", "HeaderFile", "Model") <> Model Then
+                frmMain.ShowTssl("This file isn't compatible with " & Model & ".")
+                Return False
+            End If
+            If ReadTag("ZALDEDOR", "HeaderFile", "FileType") <> "FileConfig" Then
+                frmMain.ShowTssl("This file isn't FileConfig.")
+                Return False
+            End If
+
+            '==============================================================================================
+            'Host_and_Input_Type
+            Dim strArr() As String = {"ZALDEDOR", "Host_and_Input_Type", ""}
+            cfg.HostName = ReadTag(EditArr(strArr, 2, "HostName"))
+            cfg.RemoteIP = ReadTag(EditArr(strArr, 2, "RemoteIP"))
+            cfg.RemotePort = CUShort(ReadTag(EditArr(strArr, 2, "RemotePort")))
+            cfg.ConnectType = CType([Enum].Parse(GetType(enmConnectType), ReadTag(EditArr(strArr, 2, "ConnectType"))), enmConnectType)
+
+            '==============================================================================================
+            'DataBase Identify
+            strArr = New String() {"ZALDEDOR", "DataBase", ""}
+            cfg.DeviceName = ReadTag(EditArr(strArr, 2, "DeviceName"))
+            cfg.TagNumber1 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber1")))
+            cfg.TagNumber2 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber2")))
+            cfg.TagNumber3 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber3")))
+            cfg.TagNumber4 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber4")))
+            cfg.TagNumber5 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber5")))
+            cfg.TagNumber6 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber6")))
+            cfg.TagNumber7 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber7")))
+            cfg.TagNumber8 = CByte(ReadTag(EditArr(strArr, 2, "TagNumber8")))
+            cfg.GetMsgEnable = CByte(ReadTag(EditArr(strArr, 2, "GetMsgEn")))
+
+            cfg.GroupName = ReadTag(EditArr(strArr, 2, "GroupName"))
+            cfg.GroupKey = ReadTag(EditArr(strArr, 2, "GroupKey"))
+            cfg.TableName = ReadTag(EditArr(strArr, 2, "TableName"))
+            cfg.AutoName = CByte(ReadTag(EditArr(strArr, 2, "AutoName")))
+
+            cfg.Relay1On = ReadTag(EditArr(strArr, 2, "OnRelay1"))
+            cfg.Relay1Off = ReadTag(EditArr(strArr, 2, "OffRelay1"))
+
+            cfg.Relay2On = ReadTag(EditArr(strArr, 2, "OnRelay2"))
+            cfg.Relay2Off = ReadTag(EditArr(strArr, 2, "OffRelay2"))
+
+            cfg.MonitorData = ReadTag(EditArr(strArr, 2, "MonitorData"))
+            cfg.UploadData = ReadTag(EditArr(strArr, 2, "UploadData"))
+            cfg.SMSPassword = ReadTag(EditArr(strArr, 2, "SMSPassword"))
+
+            '==============================================================================================
+            'Recipient Number
+            strArr = New String() {"ZALDEDOR", "RecipientNumber", ""}
+            For cnt As Integer = 0 To 15
+                cfg.Tels(cnt) = ReadTag(EditArr(strArr, 2, "Tel" & (cnt + 1).ToString))
+            Next cnt
+
+            '==============================================================================================
+            'Path_of_server
+            cfg.Path = ReadTag("ZALDEDOR", "Path_of_server", "Path")
+
+            '==============================================================================================
+            'FileLogger_of_server
+            strArr = New String() {"ZALDEDOR", "FileLogger_of_server", ""}
+            cfg.LogFileServer = ReadTag(EditArr(strArr, 2, "FileLogger"))
+            cfg.AccessPointName = ReadTag(EditArr(strArr, 2, "AccessPoint"))
+            cfg.UserName = ReadTag(EditArr(strArr, 2, "UserName"))
+            cfg.Password = ReadTag(EditArr(strArr, 2, "Password"))
+
+            '==============================================================================================
+            'Ai & Alarm
+            For Each oAi As clsAi In cfg.Ais
+                With oAi
+                    ' The element of this channel is picked by its BaseName attribute.
+                    strArr = New String() {"ZALDEDOR", "Ais", "Ai[@BaseName='" & .BaseName & "']", ""}
+                    .Name = ReadTag(EditArr(strArr, 3, "Name"))
+                    .Unit = ReadTag(EditArr(strArr, 3, "Unit"))
+                    .Point = CByte(ReadTag(EditArr(strArr, 3, "Point")))
+                    .Type = CType([Enum].Parse(GetType(clsAi.enmAiType), ReadTag(EditArr(strArr, 3, "Type"))), clsAi.enmAiType)
+                    .MaxScale = CSng(ReadTag(EditArr(strArr, 3, "MaxScale")))
+                    .MinScale = CSng(ReadTag(EditArr(strArr, 3, "MinScale")))
+                    .Span = CSng(ReadTag(EditArr(strArr, 3, "Span")))
+                    .Zero = CSng(ReadTag(EditArr(strArr, 3, "Zero")))
+                    .RecordEnable = CBool(ReadTag(EditArr(strArr, 3, "En")))
+
+                    '===========================================
+                    ' Alarm
+                    .Alarm(1).ArmType = CType([Enum].Parse(GetType(clsAlarm.enmArmType), ReadTag(EditArr(strArr, 3, "AlarmType1"))), clsAlarm.enmArmType)
+                    .Alarm(1).AlarmEnable = CBool(ReadTag(EditArr(strArr, 3, "AlarmEnable1")))
+                    .Alarm(1).OnRelayAlarm = CBool(ReadTag(EditArr(strArr, 3, "RelayControl1")))
+                    .Alarm(1).FilTM = CByte(ReadTag(EditArr(strArr, 3, "FilterTimeout")))
+                    .Alarm(1).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi1")))
+                    .Alarm(1).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow1")))
+                    .Alarm(1)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi1")))
+                    .Alarm(1).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow1")))
+                    .Alarm(1).MsgArm = ReadTag(EditArr(strArr, 3, "MessageAlarm1"))
+                    .Alarm(1).MsgNor = ReadTag(EditArr(strArr, 3, "MessageNormal1"))
+
+                    .Alarm(2).ArmType = CType([Enum].Parse(GetType(clsAlarm.enmArmType), ReadTag(EditArr(strArr, 3, "AlarmType2"))), clsAlarm.enmArmType)
+                    .Alarm(2).AlarmEnable = CBool(ReadTag(EditArr(strArr, 3, "AlarmEnable2")))
+                    .Alarm(2).OnRelayAlarm = CBool(ReadTag(EditArr(strArr, 3, "RelayControl2")))
+                    .Alarm(2).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi2")))
+                    .Alarm(2).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow2")))
+                    .Alarm(2)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi2")))
+                    .Alarm(2).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow2")))
+                    .Alarm(2).MsgArm = ReadTag(EditArr(strArr, 3, "MessageAlarm2"))
+                    .Alarm(2).MsgNor = ReadTag(EditArr(strArr, 3, "MessageNormal2"))
+                End With
+            Next
+
+            '==============================================================================================
+            'Di
+            For Each oDi As clsDi In cfg.Dis
+                With oDi
+                    strArr = New String() {"ZALDEDOR", "Dis", "Di[@BaseName='" & .BaseName & "']", ""}
+                    .Name = ReadTag(EditArr(strArr, 3, "Name"))
+                    .Unit = ReadTag(EditArr(strArr, 3, "Unit"))
+                    .Point = CByte(ReadTag(EditArr(strArr, 3, "Point")))
+                    .Multiply = CSng(ReadTag(EditArr(strArr, 3, "Multiply")))
+                    .Type = CType([Enum].Parse(GetType(clsDi.enmDiType), ReadTag(EditArr(strArr, 3, "Type"))), clsDi.enmDiType)
+                    .RecordEnable = CBool(ReadTag(EditArr(strArr, 3, "En")))
+
+                    '===========================================
+                    'Alarm
+                    .AlarmEnable = CBool(ReadTag(EditArr(strArr, 3, "AlarmEnable")))
+                    .FilTM = CByte(ReadTag(EditArr(strArr, 3, "FilterTimeout")))
+                    .Setpoint = CSng(ReadTag(EditArr(strArr, 3, "Setpoint")))
+                    .MsgHi = ReadTag(EditArr(strArr, 3, "MessageHi"))
+                    .MsgLow = ReadTag(EditArr(strArr, 3, "MessageLow"))
+
+                    '===========================================
+                    'TOTAL
+                    .TotalName = ReadTag(EditArr(strArr, 3, "TotalName"))
+                    .TotalCtrl = CBool(ReadTag(EditArr(strArr, 3, "TotalEn")))
+                End With
+            Next
+
+            '==============================================================================================
+            'UploadMode
+            ' UploadEnable is kept only for channels whose type is already read, so it follows the
+            ' Ai and Di types.
+            strArr = New String() {"ZALDEDOR", "Upload", ""}
+            cfg.UploadMode(enmAccessMode.Direct) = CType([Enum].Parse(GetType(enmUploadMode), ReadTag(EditArr(strArr, 2, "UploadMode"))), enmUploadMode)
+            cfg.MaxUpload = CUInt(ReadTag(EditArr(strArr, 2, "MaxUpload")))
+            cfg.UploadInv = CUInt(ReadTag(EditArr(strArr, 2, "UploadInv")))
+            cfg.UploadEnable = CUInt(ReadTag(EditArr(strArr, 2, "UploadEnable")))
+            For Each oDay As clsDayList In cfg.DayLists
+                Dim strDay As String = "DayList[@BaseName='" & oDay.BaseName & "']"
+                oDay.Enable = CBool(ReadTag("ZALDEDOR", "Upload", "Upload_DayLists", strDay, "Enable"))
+                For Each oTime As clsTimeList In oDay.TimeLists
+                    With oTime
+                        strArr = New String() {"ZALDEDOR", "Upload", "Upload_DayLists", strDay, .BaseName, ""}
+                        .Enable = CBool(ReadTag(EditArr(strArr, 5, "Enable")))
+                        .Time = StrTimeToDate(ReadTag(EditArr(strArr, 5, "Time")), f_Cul, dtBase)
+                    End With
+                Next
+            Next
+
+            '==============================================================================================
+            'Saving Data
+            ' RecordInv (seconds) comes before AvrgMeasure, as in the file.
+            strArr = New String() {"ZALDEDOR", "Record", ""}
+            cfg.RecMode = CType([Enum].Parse(GetType(enmRecMode), ReadTag(EditArr(strArr, 2, "RecordMode"))), enmRecMode)
+            cfg.RecordInv(enmPropertyType.Device) = CUInt(ReadTag(EditArr(strArr, 2, "RecordInv")))
+            cfg.AvrgMeasure(enmPropertyType.Display) = CUInt(ReadTag(EditArr(strArr, 2, "AvrgMeasure")))
+            cfg.ContinuousTime = StrTimeToDate(ReadTag(EditArr(strArr, 2, "ContinuousTime")), f_Cul, dtBase)
+            For Each oRec As clsRecList In cfg.RecLists
+                With oRec
+                    ' StartDay is fixed by the list's order, so only the stop day is read.
+                    strArr = New String() {"ZALDEDOR", "Record", "SchedulerLists", "RecList[@BaseName='" & .BaseName & "']", ""}
+                    .Enable = CBool(ReadTag(EditArr(strArr, 4, "Enable")))
+                    .StartTime = StrTimeToDate(ReadTag(EditArr(strArr, 4, "StartTime")), f_Cul, dtBase)
+                    .StopDay = CType([Enum].Parse(GetType(clsRecList.enmDay), ReadTag(EditArr(strArr, 4, "StopDay"))), clsRecList.enmDay)
+                    .StopTime = StrTimeToDate(ReadTag(EditArr(strArr, 4, "StopTime")), f_Cul, dtBase)
+                End With
+            Next
+
+            strArr = New String() {"ZALDEDOR", "Record", "Appointment", "AppointDays", ""}
+            cfg.AppointDays(0) = CBool(ReadTag(EditArr(strArr, 4, "Sunday")))
+            cfg.AppointDays(1) = CBool(ReadTag(EditArr(strArr, 4, "Monday")))
+            cfg.AppointDays(2) = CBool(ReadTag(EditArr(strArr, 4, "Tuesday")))
+            cfg.AppointDays(3) = CBool(ReadTag(EditArr(strArr, 4, "Wednesday")))
+            cfg.AppointDays(4) = CBool(ReadTag(EditArr(strArr, 4, "Thursday")))
+            cfg.AppointDays(5) = CBool(ReadTag(EditArr(strArr, 4, "Friday")))
+            cfg.AppointDays(6) = CBool(ReadTag(EditArr(strArr, 4, "Saturday")))
+            For Each oList As clsTimeList In cfg.AppointLists
+                With oList
+                    strArr = New String() {"ZALDEDOR", "Record", "Appointment", "AppointTimes", "AppointLists[@BaseName='" & .BaseName & "']", ""}
+                    .Enable = CBool(ReadTag(EditArr(strArr, 5, "Enable")))
+                    .Time = StrTimeToDate(ReadTag(EditArr(strArr, 5, "Time")), f_Cul, dtBase)
+                End With
+            Next
+
+            '==============================================================================================
+            'Saving Data Indexer
+            cfg.RearRecInx = CUInt(ReadTag("ZALDEDOR", "RecordIndexer", "RearRecInx"))
+            cfg.FrontRecInx = CUInt(ReadTag("ZALDEDOR", "RecordIndexer", "FrontRecInx"))
+            Return True
+        Catch ex As Exception
+            frmMain.ShowTssl("Error! Func OpenFileCfg : " & ex.Message)
+            Return False
+        End Try
     End Function
 
 #End Region
@@ -1742,6 +2044,276 @@ Public Class clsDataCfgV2_0_0
             Return False
         End Try
         '###############################################################################################################
+    End Function
+
+    ''' <summary>
+    ''' Reads back the image that SaveHexFile writes, field by field at the same offsets; the fixed
+    ''' texts and fill are skipped. Fields the image does not hold (the alarm setpoint of the
+    ''' unused direction, the stop days) keep their values. The channel types are taken from the
+    ''' record block's RecordEnable mask, as InputEnable reads it. Returns False when the first
+    ''' block does not carry the model text SaveHexFile writes, or on any exception (a short file).
+    ''' </summary>
+    Public Function ReadHexFile(ByVal FileName As String) As Boolean
+        Dim FileHex() As Byte
+        Dim i As Integer
+        Dim dtBase As Date = #1/1/2009#
+        ' Packed time: hours shifted left 12, minutes shifted left 6, plus seconds.
+        Dim ToTime = Function(TimeValue As UInteger) dtBase + New TimeSpan(CInt(TimeValue >> 12), CInt((TimeValue >> 6) And 63), CInt(TimeValue And 63))
+
+        Try
+            FileHex = File.ReadAllBytes(FileName)
+
+            'Start: Model & Type
+            '############################################################
+            If ToStr(FileHex, 0, 16) <> "CL27 GPRS" Then Return False
+            SerialNumber = ToStr(FileHex, 24, 4)
+            i = 128
+
+            'Start: 3G tele section
+            '############################################################
+            DialNumber = ToStr(FileHex, i, 16)
+            UserName = ToStr(FileHex, i + 16, 16)
+            Password = ToStr(FileHex, i + 32, 16)
+            LocalHost = ToStr(FileHex, i + 48, 16)
+            LocalIPBytArr = FileHex.Skip(i + 64).Take(4).ToArray
+            GatewayIPBytArr = FileHex.Skip(i + 68).Take(4).ToArray
+            SubnetIPBytArr = FileHex.Skip(i + 72).Take(4).ToArray
+            PriDnsIPBytArr = FileHex.Skip(i + 76).Take(4).ToArray
+            SecDnsIPBytArr = FileHex.Skip(i + 80).Take(4).ToArray
+            ' 1 is DNS_Name and 0 is IP, the reverse of the enum's numbering.
+            If FileHex(i + 84) = 1 Then ConnectType = enmConnectType.DNS_Name Else ConnectType = enmConnectType.IP
+
+            'Start: Server_Info (first port and address of the four)
+            RemotePort = ToUInt16(FileHex, i + 92)
+            RemoteIPBytArr = FileHex.Skip(i + 100).Take(4).ToArray
+            ' The counter calibration block that follows is all zero.
+            i = 384
+
+            'Start: Channel
+            '############################################################
+            For Each oData As clsDi In m_Dis
+                With oData
+                    .Name = ToStr(FileHex, i, 16)
+                    .Unit = ToStr(FileHex, i + 16, 12)
+                    .Point = FileHex(i + 28)
+                    .Type = CType(FileHex(i + 29), clsDi.enmDiType)
+                    .RecordEnable = (FileHex(i + 30) = 1)
+                    .Multiply = ToSng(FileHex, i + 32)
+                End With
+                i += 64
+            Next
+
+            For Each oAi As clsAi In m_Ais
+                With oAi
+                    .Name = ToStr(FileHex, i, 16)
+                    .Unit = ToStr(FileHex, i + 16, 12)
+                    .Point = FileHex(i + 28)
+                    .AiType = FileHex(i + 29)
+                    .RecordEnable = (FileHex(i + 30) = 1)
+                    .MaxIn = ToSng(FileHex, i + 32)
+                    .MinIn = ToSng(FileHex, i + 36)
+                    ' The scales go before the alarms' setpoints, which are checked against them.
+                    .MaxScale = ToSng(FileHex, i + 40)
+                    .MinScale = ToSng(FileHex, i + 44)
+                    .RTer = ToSng(FileHex, i + 48)
+                    .Span = ToSng(FileHex, i + 52)
+                    .Zero = ToSng(FileHex, i + 56)
+                    .Bias = ToSng(FileHex, i + 60)
+                End With
+                i += 64
+            Next
+            ' The types live in the RecordEnable byte of the record block (offset 4608 + 5). They
+            ' are set here because UploadEnable below keeps only channels of a used type.
+            InputEnable = FileHex(4613)
+            ' A block of 0xFF, then the second AI table.
+            i += 128
+
+            For Each oAi As clsAi In m_Ais
+                With oAi
+                    .CurrExecute = ToSng(FileHex, i)
+                    .ResOffset = ToSng(FileHex, i + 4)
+                    .Attend = ToSng(FileHex, i + 8)
+                End With
+                i += 32
+            Next
+
+            'Zero & Span
+            Zero100mV = ToSng(FileHex, i)
+            Zero500mV = ToSng(FileHex, i + 4)
+            Zero1Volt = ToSng(FileHex, i + 8)
+            Zero2Volt = ToSng(FileHex, i + 12)
+            Span100mV = ToSng(FileHex, i + 16)
+            Span500mV = ToSng(FileHex, i + 20)
+            Span1Volt = ToSng(FileHex, i + 24)
+            Span2Volt = ToSng(FileHex, i + 28)
+            ' Then two blocks of 0xFF.
+            i += 3 * 128
+
+            'Start String
+            AccessPointName = ToStr(FileHex, i, 32)
+            TableName = ToStr(FileHex, i + 32, 32)
+            GroupName = ToStr(FileHex, i + 64, 32)
+            GroupKey = ToStr(FileHex, i + 96, 16)
+            AutoName = FileHex(i + 112)
+            SMSPassword = ToStr(FileHex, i + 116, 12)
+            ' Then a reserved block.
+            i += 2 * 128
+
+            'Start: Path
+            Path = ToStr(FileHex, i, 64)
+            DeviceName = ToStr(FileHex, i + 64, 32)
+            TagNumber1 = FileHex(i + 96)
+            TagNumber2 = FileHex(i + 97)
+            TagNumber3 = FileHex(i + 98)
+            TagNumber4 = FileHex(i + 99)
+            TagNumber5 = FileHex(i + 100)
+            TagNumber6 = FileHex(i + 101)
+            TagNumber7 = FileHex(i + 102)
+            TagNumber8 = FileHex(i + 103)
+            MaxUpload = ToUInt32(FileHex, i + 104)
+            GetMsgEnable = FileHex(i + 112)
+            i += 128
+
+            'String(MonitorData, .....): the first of the four equal slots
+            LogFileServer = ToStr(FileHex, i, 32)
+            i += 128
+
+            'Start String: Name
+            HostName = ToStr(FileHex, i, 32)
+            i += 128
+
+            'Start Channel(Alarms)
+            ' The image holds the setpoint and release value of the alarm's own direction only.
+            ' The setpoint goes first, because the release value is taken from it.
+            For Each oAi As clsAi In m_Ais
+                For Each oAlarm As clsAlarm In oAi.Alarm
+                    With oAlarm
+                        .AlarmEnable = (FileHex(i) = 1)
+                        .ArmType = CType(FileHex(i + 1), clsAlarm.enmArmType)
+                        .FilTM = CByte(ToUInt16(FileHex, i + 2))
+                        If .ArmType = clsAlarm.enmArmType.High Then
+                            .SetpointHi = ToSng(FileHex, i + 4)
+                            .HysterHi(clsAlarm.enmHysMode.Device) = ToSng(FileHex, i + 8)
+                        Else
+                            .SetpointLow = ToSng(FileHex, i + 4)
+                            .HysterLow(clsAlarm.enmHysMode.Device) = ToSng(FileHex, i + 8)
+                        End If
+                        .OnRelayAlarm = (FileHex(i + 12) = 1)
+                    End With
+                    i += 16
+                Next
+            Next
+
+            For Each oData As clsDi In m_Dis
+                With oData
+                    .AlarmEnable = (FileHex(i) = 1)
+                    .FilTM = CByte(ToUInt16(FileHex, i + 2))
+                    .Setpoint = ToSng(FileHex, i + 4)
+                End With
+                i += 16
+            Next
+
+            'Start: DayList & TimeList
+            ' 96 bytes of 0xFF and six fixed 12-byte records precede the appointment mask.
+            i += 96 + 72
+            Dim flage As UInteger = ToUInt32(FileHex, i)
+            For cnt1 As Integer = 1 To 24
+                AppointLists(cnt1).Enable = ((flage And CType(1 << (cnt1 - 1), UInteger)) <> 0)
+            Next
+            i += 56
+
+            'Relay String
+            Relay1On = ToStr(FileHex, i, 12)
+            Relay1Off = ToStr(FileHex, i + 16, 12)
+            Relay2On = ToStr(FileHex, i + 32, 12)
+            Relay2Off = ToStr(FileHex, i + 48, 12)
+            MonitorData = ToStr(FileHex, i + 64, 12)
+            UploadData = ToStr(FileHex, i + 80, 12)
+            i += 128
+
+            'All phone numbers
+            For cnt As Integer = 0 To 15
+                Me(cnt) = ToStr(FileHex, i, 16)
+                i += 16
+            Next
+
+            'Alarms Msg
+            For Each oAi As clsAi In m_Ais
+                oAi(1).MsgArm = ToStr(FileHex, i, 64)
+                oAi(2).MsgArm = ToStr(FileHex, i + 64, 64)
+                i += 128
+            Next
+            For Each oData As clsDi In m_Dis
+                oData.MsgHi = ToStr(FileHex, i, 64)
+                i += 64
+            Next
+            ' Six 64-byte fill records and the second copy of the numbers.
+            i += 6 * 64 + 16 * 16
+
+            'Start: Upload
+            UploadMode(enmAccessMode.Module_) = CType(FileHex(i), enmUploadMode)
+            ' A day with Order 7 is bit 0, any other Order n is bit n.
+            For Each oDay As clsDayList In DayLists
+                oDay.Enable = ((FileHex(i + 1) And (1 << CInt(IIf(oDay.Order = 7, 0, oDay.Order)))) <> 0)
+            Next
+            UploadInv = ToUInt32(FileHex, i + 4)
+            UploadEnable = ToUInt32(FileHex, i + 8)
+
+            ' Days go Sunday first: cnt = 1 is DayLists(7), cnt = 2 to 7 are DayLists(1) to (6).
+            Dim DayIndex, TimeIndex As Integer
+            For cnt As Integer = 1 To 7
+                DayIndex = CInt(IIf(cnt = 1, 7, cnt - 1))
+                Dim TimeFlag As UShort = ToUInt16(FileHex, i + 12 + (cnt - 1) * 2)
+                Dim TimeStart As Integer = i + 28 + (cnt - 1) * 64
+                TimeIndex = 0
+                For Each oTime As clsTimeList In DayLists(DayIndex).TimeLists
+                    oTime.Enable = ((TimeFlag And (1 << TimeIndex)) <> 0)
+                    oTime.Time = ToTime(ToUInt32(FileHex, TimeStart + TimeIndex * 4))
+                    TimeIndex += 1
+                Next
+            Next
+            ' 28-byte header, 7 × 64 times, 36 bytes of fill.
+            i += 28 + 7 * 64 + 36
+
+            'Start: Record
+            For BitIndex As Integer = 0 To 6
+                AppointDays(BitIndex) = ((FileHex(i) And (1 << BitIndex)) <> 0)
+            Next
+            For cnt1 As Integer = 0 To 6
+                RecLists(cnt1 + 1).Enable = ((FileHex(i + 3) And (1 << cnt1)) <> 0)
+            Next
+            RecMode = CType(FileHex(i + 4), enmRecMode)
+            ' RecordInv goes first: the device's averaging value is divided into it.
+            RecordInv(enmPropertyType.Device) = ToUInt32(FileHex, i + 8)
+            AvrgMeasure(enmPropertyType.Device) = ToUInt32(FileHex, i + 12)
+            For cnt As Integer = 1 To 7
+                RecLists(cnt).StartTime = ToTime(ToUInt32(FileHex, i + 16 + (cnt - 1) * 4))
+                RecLists(cnt).StopTime = ToTime(ToUInt32(FileHex, i + 48 + (cnt - 1) * 4))
+            Next
+            ContinuousTime = ToTime(ToUInt32(FileHex, i + 44))
+            i += 128
+
+            'Normal Msg
+            For Each oAi As clsAi In m_Ais
+                oAi(1).MsgNor = ToStr(FileHex, i, 64)
+                oAi(2).MsgNor = ToStr(FileHex, i + 64, 64)
+                i += 128
+            Next
+            For Each oData As clsDi In m_Dis
+                oData.MsgLow = ToStr(FileHex, i, 64)
+                i += 64
+            Next
+
+            'Totals
+            For Each oData As clsDi In m_Dis
+                oData.TotalName = ToStr(FileHex, i, 16)
+                oData.TotalCtrl = (FileHex(i + 16) = 1)
+                i += 64
+            Next
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 #End Region
 
@@ -3333,6 +3905,15 @@ Public Class clsDataCfgV2_0_0
     Enum enmConnectType As UShort
         DNS_Name = 0
         IP = 1
+    End Enum
+
+    ''' <summary>
+    ''' Module blocks that the factory tab writes on their own.
+    ''' </summary>
+    Enum enmDataCfgAddress As Byte
+        TeachMaxIn = &HE
+        TeachMinIn = &HF
+        AiCalibration = &H10
     End Enum
 #End Region
 

@@ -28,6 +28,16 @@ Public Class clsRecList
     Dim m_StartTime As DateTime
     Dim m_StopTime As DateTime
 
+    ''' <summary>
+    ''' Order 1 to 7 is the window that starts on Sunday to Saturday; it stops on the same day
+    ''' until StopDay is set.
+    ''' </summary>
+    Sub New(ByVal Order As Byte)
+        m_Order = Order
+        m_BaseName = "R" & Order.ToString
+        m_StartDay = CType(Order - 1, enmDay)
+        m_StopDay = m_StartDay
+    End Sub
     ReadOnly Property Order() As Byte
         Get
             Order = m_Order

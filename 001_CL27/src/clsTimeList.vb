@@ -21,6 +21,10 @@ Public Class clsTimeList
             BaseName = m_BaseName
         End Get
     End Property
+    Sub New(ByVal Order As Byte)
+        m_Order = Order
+        m_BaseName = "T" & Order.ToString
+    End Sub
     Property Enable() As Boolean
         Get
             Enable = m_Enable

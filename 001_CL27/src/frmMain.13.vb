@@ -1,7 +1,6 @@
 Imports CL27.frmMain.enmPID
 Imports System.IO.Ports
 Imports System.Windows.Forms.MessageBoxIcon
-Imports CL27.Func
 Imports System.IO
 Imports CL27.clsFunc
 
@@ -40,6 +39,43 @@ Partial Public Class frmMain
         Edt_No_Rmv
         Edt_Rmv
         Crt_Use_Old
+        ' Other names of the members above, as the handlers call them.
+        NoAck = No_Ack
+        NACK = No_Ack
+        NakAdjust = No_Ack
+        Rpl_Write = Ack
+        AckAdjust = Ack
+        Rpl_Read = Response
+        ReadValue = Read
+        TxRxModule = Read
+        dataInput1 = Read
+        LogMem = Read
+        SetRealTimeclock = Write
+        Setting = Identifier
+        SaveData = SaveConfig
+        SaveModule = SaveConfig
+        Reboot = ResetSystem
+        DataDwn = DisplayData
+        DataDownLoad = DisplayData
+        GetFileLog = DisplayLogging
+        New_SyncDatabase = Crt_Clr
+        NewBackup_SyncDatabase = Crt_Backup
+        Old_SyncDatabase = Crt_Use_Old
+        Sync_DataRemain = Edt_No_Rmv
+        Sync_DataNoRemain = Edt_Rmv
+        Sync_UploadNow = UploadData
+        Sync_CheckModem = ControlModem
+    End Enum
+
+    ' Message IDs of a module reply (the byte after '#').
+    Public Enum enmMSGID As Byte
+        Ack = enmPID.Ack
+        Nack = enmPID.No_Ack
+    End Enum
+
+    Public Enum enmCID As Byte
+        Ack = enmPID.Ack
+        Nack = enmPID.No_Ack
     End Enum
 
     ''' <summary>

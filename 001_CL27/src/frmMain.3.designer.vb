@@ -551,7 +551,7 @@ Partial Class frmMain
         Me.trvScd.Size = New System.Drawing.Size(169, 372)
         Me.trvScd.StateImageList = Me.imlICO
         Me.trvScd.TabIndex = 0
-        Me.imlICO.ImageStream = CType(resources.GetObject("imlICO.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlICO.Images.AddStrip(CType(resources.GetObject("imlICO.ImageStrip"), System.Drawing.Image))
         Me.imlICO.TransparentColor = System.Drawing.Color.Transparent
         Me.imlICO.Images.SetKeyName(0, "Defalt.png")
         Me.imlICO.Images.SetKeyName(1, "Enable.png")

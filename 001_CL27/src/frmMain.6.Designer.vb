@@ -71,7 +71,7 @@ Partial Class frmMain
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddStrip(CType(resources.GetObject("ImageList1.ImageStrip"), System.Drawing.Image))
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "Defalt.png")
         Me.ImageList1.Images.SetKeyName(1, "AioEna.png")
@@ -101,7 +101,7 @@ Partial Class frmMain
         '
         'imlStTest
         '
-        Me.imlStTest.ImageStream = CType(resources.GetObject("imlStTest.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlStTest.Images.AddStrip(CType(resources.GetObject("imlStTest.ImageStrip"), System.Drawing.Image))
         Me.imlStTest.TransparentColor = System.Drawing.Color.Transparent
         Me.imlStTest.Images.SetKeyName(0, "Arrow.gif")
         Me.imlStTest.Images.SetKeyName(1, "OK.png")

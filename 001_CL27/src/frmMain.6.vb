@@ -76,7 +76,7 @@ Partial Public Class frmMain
         InitializeComponent()
 
         Me.dataCfg = New clsDataCfgV2_0_0
-        ' Position i in this array matches dtpTm(i) and DayCurrent.TimeList(i + 1). The handlers
+        ' Position i in this array matches dtpTm(i) and DayCurrent.TimeLists(i + 1). The handlers
         ' below depend on that order, so do not change it.
         Me.chkEnb = New CheckBox() {Me.chkEnb1, Me.chkEnb2, Me.chkEnb3, Me.chkEnb4, _
                           Me.chkEnb5, Me.chkEnb6, Me.chkEnb7, Me.chkEnb8, _
@@ -180,7 +180,7 @@ Partial Public Class frmMain
             dtpTm(indChk).Enabled = False
         End If
 
-        Dim tlT As clsTimeList = DayCurrent.TimeList(indChk + 1)
+        Dim tlT As clsTimeList = DayCurrent.TimeLists(indChk + 1)
         tlT.Enable = c.Checked
 
         Cursor.Current = Cursors.WaitCursor
@@ -247,7 +247,7 @@ Partial Public Class frmMain
         If dtpt.Tag <> "EndEdit" Then Return
         Dim indDtp As Integer = Array.IndexOf(dtpTm, dtpt)
         ' indDtp + 1 converts the 0-based picker position into the 1-based TimeList index.
-        Dim tlT As clsTimeList = DayCurrent.TimeList(indDtp + 1)
+        Dim tlT As clsTimeList = DayCurrent.TimeLists(indDtp + 1)
         tlT.Time = dtpt.Value
         Cursor.Current = Cursors.WaitCursor
         trvScd.BeginUpdate()

@@ -66,7 +66,7 @@ Partial Public Class frmMain
                 With dataCfg
                     ' Byte 0 is the upload mode for the module access mode only.
                     data(0) = .UploadMode(clsDataCfgV2_0_0.enmAccessMode.Module_)
-                    Array.ConstrainedCopy(GetBytes(.MaxUpload), 0, data, 1, 2)
+                    Array.ConstrainedCopy(GetBytes(.MaxUpload), 2, data, 1, 2)
                     Array.ConstrainedCopy(GetBytes(.UploadInv), 0, data, 3, 4)
                     Array.ConstrainedCopy(GetBytes(.UploadEnable), 0, data, 7, 4)
                 End With
@@ -107,30 +107,30 @@ Partial Public Class frmMain
                 ' The two relay-alarm bytes come only from analog input 1's alarm items.
                 data(12) = dataCfg.Ais(1).Item(1).OnRelayAlarm
                 data(13) = dataCfg.Ais(1).Item(2).OnRelayAlarm
-            ' The 16 groups go out four per block, 15 bytes each: block 31 holds Groups(0) to
-            ' Groups(3), and block 34 holds Groups(12) to Groups(15).
+            ' The 16 groups go out four per block, 15 bytes each: block 31 holds Tels(0) to
+            ' Tels(3), and block 34 holds Tels(12) to Tels(15).
             Case 31
                 With dataCfg
                     For i As Integer = 0 To 3
-                        Array.ConstrainedCopy(GetBytes(.Groups(i), 15), 0, data, i * 15, 15)
+                        Array.ConstrainedCopy(GetBytes(.Tels(i), 15), 0, data, i * 15, 15)
                     Next
                 End With
             Case 32
                 With dataCfg
                     For i As Integer = 0 To 3
-                        Array.ConstrainedCopy(GetBytes(.Groups(i + 4), 15), 0, data, i * 15, 15)
+                        Array.ConstrainedCopy(GetBytes(.Tels(i + 4), 15), 0, data, i * 15, 15)
                     Next
                 End With
             Case 33
                 With dataCfg
                     For i As Integer = 0 To 3
-                        Array.ConstrainedCopy(GetBytes(.Groups(i + 8), 15), 0, data, i * 15, 15)
+                        Array.ConstrainedCopy(GetBytes(.Tels(i + 8), 15), 0, data, i * 15, 15)
                     Next
                 End With
             Case 34
                 With dataCfg
                     For i As Integer = 0 To 3
-                        Array.ConstrainedCopy(GetBytes(.Groups(i + 12), 15), 0, data, i * 15, 15)
+                        Array.ConstrainedCopy(GetBytes(.Tels(i + 12), 15), 0, data, i * 15, 15)
                     Next
                 End With
             Case 37
