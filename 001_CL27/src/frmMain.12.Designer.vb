@@ -34,6 +34,7 @@ Partial Class frmMain
     Friend WithEvents Label95 As System.Windows.Forms.Label
     Friend WithEvents chkBackup As System.Windows.Forms.CheckBox
     Friend WithEvents tsbRTC As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbChkMdm As System.Windows.Forms.ToolStripButton
     Friend WithEvents tbpSMS As System.Windows.Forms.TabPage
     Friend WithEvents pnlSMSCmd As System.Windows.Forms.Panel
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox

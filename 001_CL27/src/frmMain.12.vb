@@ -517,7 +517,7 @@ Partial Public Class frmMain
         Return (strRes)
     End Function
 
-    Private Sub tsbChkMdm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbChkMdm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbChkMdm.Click
         Me.Cursor = Cursors.WaitCursor
         EnableFrm(False)
         Try

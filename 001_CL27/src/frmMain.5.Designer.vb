@@ -849,7 +849,7 @@ Partial Class frmMain
         '
         'tspTool
         '
-        Me.tspTool.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbOpen, Me.tsbSave, Me.ToolStripSeparator2, Me.tsbWrite, Me.tsbRead, Me.tsbReboot, Me.tsbRTC, Me.ToolStripSeparator10, Me.tsbCon, Me.ToolStripSeparator9})
+        Me.tspTool.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbOpen, Me.tsbSave, Me.ToolStripSeparator2, Me.tsbWrite, Me.tsbRead, Me.tsbReboot, Me.tsbRTC, Me.tsbChkMdm, Me.ToolStripSeparator10, Me.tsbCon, Me.ToolStripSeparator9})
         Me.tspTool.Location = New System.Drawing.Point(0, 24)
         Me.tspTool.Name = "tspTool"
         Me.tspTool.Size = New System.Drawing.Size(608, 25)
@@ -917,6 +917,12 @@ Partial Class frmMain
         Me.tsbRTC.Name = "tsbRTC"
         Me.tsbRTC.Size = New System.Drawing.Size(49, 22)
         Me.tsbRTC.Text = "RTC"
+        '
+        'tsbChkMdm
+        '
+        Me.tsbChkMdm.Enabled = False
+        Me.tsbChkMdm.Name = "tsbChkMdm"
+        Me.tsbChkMdm.Text = "Check Modem"
         '
         'ToolStripSeparator10
         '

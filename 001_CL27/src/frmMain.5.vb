@@ -56,6 +56,7 @@ Partial Public Class frmMain
             Me.tsmiReboot.Enabled = True
             Me.tsbReboot.Enabled = True
             tsbRTC.Enabled = True
+            tsbChkMdm.Enabled = True
 
             Me.tsbCon.Image = My.Resources.PngCon
             Me.frmAbout1.lblProductver.Enabled = True
@@ -83,6 +84,7 @@ Partial Public Class frmMain
             Me.tsmiReboot.Enabled = False
             Me.tsbReboot.Enabled = False
             tsbRTC.Enabled = False
+            tsbChkMdm.Enabled = False
 
             Me.tsbCon.Image = My.Resources.PngDiscon
             Me.frmAbout1.lblProductver.Enabled = False

@@ -582,6 +582,7 @@ Partial Class frmMain
         Me.tsbRead = New System.Windows.Forms.ToolStripButton
         Me.tsbReboot = New System.Windows.Forms.ToolStripButton
         Me.tsbRTC = New System.Windows.Forms.ToolStripButton
+        Me.tsbChkMdm = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator
         Me.tsbCon = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator
