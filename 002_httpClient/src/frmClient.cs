@@ -820,7 +820,7 @@ namespace httpClient
             // 
             // imgList
             // 
-            imgList.ImageStream = ((ImageListStreamer)(resources.GetObject("imgList.ImageStream")));
+            imgList.Images.AddStrip((Image)(resources.GetObject("imgList.ImageStrip")));
             imgList.TransparentColor = Color.Transparent;
             imgList.Images.SetKeyName(0, "CL27.png");
             imgList.Images.SetKeyName(1, "Description.png");
@@ -1406,7 +1406,7 @@ namespace httpClient
                     list.Add(item);
                 }
             }
-            list2.Clear();
+            list2?.Clear();
             return list;
         }
 
@@ -2092,8 +2092,7 @@ namespace httpClient
             }
             UriBuilder uriBuilder = new UriBuilder();
             uriBuilder.Host = getServerName();
-            // Ports above 32767 throw OverflowException here.
-            uriBuilder.Port = Convert.ToInt16(getPort());
+            uriBuilder.Port = Convert.ToInt32(getPort());
             uriBuilder.Path = mPath[0] + "/" + msgInfo.Path + mAttach[0];
             showProgressBar();
             updateLbl("", "Dowloading file from Server.....");
@@ -2166,7 +2165,7 @@ namespace httpClient
             UriBuilder uriBuilder = new UriBuilder();
             string path = getPath();
             uriBuilder.Host = getServerName();
-            uriBuilder.Port = Convert.ToInt16(getPort());
+            uriBuilder.Port = Convert.ToInt32(getPort());
             uriBuilder.Path = path + "/" + mMsg.Path + attachParts[0];
             showProgressBar();
             updateLbl("", "Dowloading file from Server.....");
@@ -2258,9 +2257,8 @@ namespace httpClient
             string serverName = getServerName();
             string port = getPort();
             uriBuilder.Host = serverName;
-            // Convert.ToInt16 limits the port to 32767. A larger port such as 40000 throws
-            // OverflowException, and non-numeric text throws FormatException.
-            uriBuilder.Port = Convert.ToInt16(port);
+            // Non-numeric text throws FormatException.
+            uriBuilder.Port = Convert.ToInt32(port);
             // getserverPath returns the bare server path without "message.php". Example: path
             // "wis", message path "dev01/" and file "fw.bin" give "wis/dev01/fw.bin".
             uriBuilder.Path = path + "/" + mMsg.Path + array[0];
