@@ -291,6 +291,7 @@ Public Class clsDataCfgV2_0_0
         m_UserName = ""
         m_Password = ""
 
+        m_RemotePort = 59999
         m_MaxUpload = 1
         m_AvrgMeasure = 1
         m_ContinuousTime = dtBase

@@ -47,6 +47,8 @@ Partial Public Class frmMain
             ' The delegates and msgTest1 are set before the handler is attached, because
             ' DataReceived is raised on a secondary thread and may fire at once.
             AddHandler SerialPort1.DataReceived, AddressOf SerialPort1_DataReceived
+            ' Mono's SerialPort never raises DataReceived, so there tmrRxPoll calls the handler.
+            tmrRxPoll.Enabled = Type.GetType("Mono.Runtime") IsNot Nothing
             tmrFnhTest.Enabled = True
             ' Controls stay disabled on this path. FinishStepTest re-enables them when the test
             ' ends.
@@ -153,6 +155,20 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Stands in for the DataReceived event where the port never raises it (Mono): while the
+    ''' sync test runs, waiting bytes go to SerialPort1_DataReceived on the UI thread. The timer
+    ''' is off while the handler runs, so a message box it opens is not entered again.
+    ''' </summary>
+    Private WithEvents tmrRxPoll As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Private Sub tmrRxPoll_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRxPoll.Tick
+        If SerialPort1.BytesToRead = 0 Then Exit Sub
+        tmrRxPoll.Enabled = False
+        SerialPort1_DataReceived(SerialPort1, Nothing)
+        tmrRxPoll.Enabled = threadSafeDelegate IsNot Nothing
+    End Sub
+
+    ''' <summary>
     ''' Ends the test that btnTest_Click started and restores the controls it disabled. It touches
     ''' controls, so it must run on the UI thread; RfhStepTest marshals calls to it.
     ''' </summary>
@@ -162,6 +178,7 @@ Partial Public Class frmMain
         ' dialog waits.
         tmrFnhTest.Enabled = False
         RemoveHandler SerialPort1.DataReceived, AddressOf SerialPort1_DataReceived
+        tmrRxPoll.Enabled = False
         threadSafeDelegate = Nothing
         threadRfhStepTest = Nothing
         MessageBox.Show(Msg, "Test module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)

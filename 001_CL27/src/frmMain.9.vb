@@ -322,6 +322,12 @@ Refresh:
             ' opens it with the application associated with its type, and any failure shows one
             ' message.
             pr.StartInfo.FileName = GetAppPath() & "\Help\" & InitialFileHelp
+            ' Mono's shell execute on Linux never hands a document to xdg-open, so there the file
+            ' is given to xdg-open itself.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                pr.StartInfo.Arguments = """" & Path.Combine(GetAppPath(), "Help", InitialFileHelp) & """"
+                pr.StartInfo.FileName = "xdg-open"
+            End If
             pr.Start()
         Catch ex As Exception
             MessageBox.Show("Can't open Help File.", ProgramName & " - " & "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
