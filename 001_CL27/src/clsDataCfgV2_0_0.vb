@@ -292,6 +292,7 @@ Public Class clsDataCfgV2_0_0
         m_Password = ""
 
         m_RemotePort = 59999
+        m_RecordInv = 60
         m_MaxUpload = 1
         m_AvrgMeasure = 1
         m_ContinuousTime = dtBase

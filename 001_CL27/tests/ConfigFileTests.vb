@@ -91,10 +91,6 @@ Public Class ConfigFileTests
         Return list
     End Function
 
-    Private Shared Function TempFile(ByVal ext As String) As String
-        Return Path.Combine(Path.GetTempPath(), "cl27-test-" & Guid.NewGuid().ToString("N") & ext)
-    End Function
-
     Private Shared Function Without(ByVal list As List(Of String), ByVal ParamArray names() As String) As List(Of String)
         Return list.Where(Function(s) Not names.Contains(s.Substring(0, s.IndexOf("="c)))).ToList()
     End Function
@@ -107,7 +103,7 @@ Public Class ConfigFileTests
                    frm.RefreshControl()
                    Dim before As List(Of String) = Snapshot(frm)
                    Assert.Contains("txtDevName=Dev-1", before)
-                   Dim file As String = TempFile(".xml")
+                   Dim file As String = App.TempFile(".xml")
                    Assert.Contains("Save File Successfully.", Dialogs.During(Sub() App.Click(frm, "tsmiSave"), file))
 
                    frm = App.Start()
@@ -125,7 +121,7 @@ Public Class ConfigFileTests
                    frm.dataCfg.SerialNumber = "S123"
                    frm.RefreshControl()
                    Dim before As List(Of String) = Snapshot(frm)
-                   Dim file As String = TempFile(".cfg")
+                   Dim file As String = App.TempFile(".cfg")
                    Assert.Contains("Save File Successfully.", Dialogs.During(Sub() App.Click(frm, "tsmiExport"), file))
                    Assert.Equal(8192L, New FileInfo(file).Length)
 
@@ -151,7 +147,7 @@ Public Class ConfigFileTests
                                                      App.Click(f, "OK_Button")
                                                  End Sub
                    Dialogs.During(Sub() App.Click(frm, "tsmiAdv"), edit)
-                   Dim file As String = TempFile(".xml")
+                   Dim file As String = App.TempFile(".xml")
                    Dialogs.During(Sub() App.Click(frm, "tsmiSave"), file)
 
                    Dim doc As New XmlDocument
@@ -263,7 +259,7 @@ Public Class ConfigFileTests
         Ui.Run(Sub()
                    Dim frm As frmMain = App.Start()
                    frm.dataCfg.DeviceName = "kept"
-                   Dim file As String = TempFile(".xml")
+                   Dim file As String = App.TempFile(".xml")
                    IO.File.WriteAllText(file, xml)
                    Assert.Equal({"Can't Open File"}, Dialogs.During(Sub() App.Click(frm, "tsmiOpen"), file))
                    Assert.Equal(status, CType(App.Member(frm, "ToolStripStatusLabel3"), ToolStripItem).Text)
@@ -275,12 +271,12 @@ Public Class ConfigFileTests
     Public Sub ImportRefusesWhatIsNotAWholeImage()
         Ui.Run(Sub()
                    Dim frm As frmMain = App.Start()
-                   Dim image As String = TempFile(".cfg")
+                   Dim image As String = App.TempFile(".cfg")
                    Dialogs.During(Sub() App.Click(frm, "tsmiExport"), image)
                    Dim bytes() As Byte = IO.File.ReadAllBytes(image)
-                   Dim cut As String = TempFile(".cfg")
+                   Dim cut As String = App.TempFile(".cfg")
                    IO.File.WriteAllBytes(cut, bytes.Take(4096).ToArray())
-                   Dim other As String = TempFile(".cfg")
+                   Dim other As String = App.TempFile(".cfg")
                    bytes(0) = AscW("X"c)
                    IO.File.WriteAllBytes(other, bytes)
                    For Each file As String In {cut, other}

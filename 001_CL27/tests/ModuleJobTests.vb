@@ -173,7 +173,7 @@ Public Class ModuleJobTests
     <Fact>
     Public Sub SaveFileDataDownloadsTheChosenRecordsToCsv()
         Connected(Sub(frm)
-                      Dim csv As String = Path.Combine(Path.GetTempPath(), "cl27-test-" & Guid.NewGuid().ToString("N") & ".csv")
+                      Dim csv As String = App.TempFile(".csv")
                       Dim seen As List(Of String) = Dialogs.During(Sub() App.Click(frm, "tsmiLdData"), csv, Typed("1"), Typed("3"))
                       Assert.Equal("File '" & csv & "' save complete.", seen.Last())
                       ' A header, then records 1 to 3 counted from the oldest: consecutive ring slots.

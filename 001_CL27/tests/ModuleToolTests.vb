@@ -14,10 +14,6 @@ Public Class ModuleToolTests
         Return CType(App.Member(owner, name), T)
     End Function
 
-    Private Shared Function TempFile(ByVal ext As String) As String
-        Return Path.Combine(Path.GetTempPath(), "cl27-test-" & Guid.NewGuid().ToString("N") & ext)
-    End Function
-
     ''' <summary>Lets the program's timers run, as a user waiting does, until done or 30 s pass.</summary>
     Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(30)
@@ -43,7 +39,7 @@ Public Class ModuleToolTests
     <Fact>
     Public Sub LoggingShowsSavesAndClearsTheModulesLog()
         Connected(Sub(frm)
-                      Dim csv As String = TempFile(".csv")
+                      Dim csv As String = App.TempFile(".csv")
                       Dim log As TextBox = Ctl(Of TextBox)(frm, "txtLogging")
                       Dim seen As List(Of String) = Dialogs.During(Sub() ModuleStub.Press(frm, "tbpLogging", "btnLogging"), DialogResult.OK, csv)
                       Assert.Equal("Do you want to save Logging File.", seen.First())
@@ -71,7 +67,7 @@ Public Class ModuleToolTests
     <Fact>
     Public Sub SyncDatabaseTestStepsToCompleteAndSavesItsLog()
         Connected(Sub(frm)
-                      Dim txt As String = TempFile(".txt")
+                      Dim txt As String = App.TempFile(".txt")
                       Dim btnTest As Button = Ctl(Of Button)(frm, "btnTest")
                       ' The test goes on after the click, driven by the lines the module sends.
                       Dim seen As List(Of String) = Dialogs.During(Sub()

@@ -86,6 +86,16 @@ Public NotInheritable Class App
         Throw New MissingMemberException(obj.GetType().Name, name)
     End Function
 
+    ''' <summary>
+    ''' A new file name in the tests' own folder. Mono's file dialogs open in the last folder used
+    ''' and read every file there, so they are never sent to the temp folder itself, where the
+    ''' runtime's named pipes block that read.
+    ''' </summary>
+    Public Shared Function TempFile(ByVal ext As String) As String
+        Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "cl27-tests")).FullName
+        Return IO.Path.Combine(dir, Guid.NewGuid().ToString("N") & ext)
+    End Function
+
     Public Shared Sub Click(ByVal obj As Object, ByVal name As String)
         Dim item As Object = Member(obj, name)
         If TypeOf item Is ToolStripItem Then CType(item, ToolStripItem).PerformClick() Else CType(item, Button).PerformClick()

@@ -18,7 +18,11 @@ module_stub() {
   pid=$(cat "$run/module.pid" 2>/dev/null)
 
   if [ "$1" = stop ]; then
-    if [ -n "$pid" ] && kill "$pid" 2>/dev/null; then echo "module stopped" >&2; fi
+    if [ -n "$pid" ] && kill "$pid" 2>/dev/null; then
+      # It saves its memory on the way out: wait, so the state file is final when this returns.
+      while kill -0 "$pid" 2>/dev/null; do sleep 0.1; done
+      echo "module stopped" >&2
+    fi
     rm -f "$run/module.pid"
     return 0
   fi
