@@ -36,21 +36,9 @@ Public Class ModuleJobTests
     End Function
 
     ''' <summary>Starts the program, connects it (no setter may complain), runs body, closes it.</summary>
-    Private Shared Sub Connected(ByVal body As Action(Of frmMain))
-        Ui.Run(Sub()
-                   Dim frm As frmMain = App.Start()
-                   Try
-                       Assert.Equal({"Connect module succeeded."}, ModuleStub.Connect(frm))
-                       body(frm)
-                   Finally
-                       frm.Close()
-                   End Try
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub ConnectFillsTheFormFromTheModuleAndDisconnectClosesThePort()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       ' The stand-in's factory server settings point at this machine's web server.
                       Assert.Equal("0001", Ctl(Of TextBox)(frm, "txtSerialNum").Text)
                       Assert.Equal("localhost", Ctl(Of TextBox)(frm, "txtHostIP").Text)
@@ -83,7 +71,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub ReadBringsBackTheModulesConfiguration()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim name As TextBox = Ctl(Of TextBox)(frm, "txtDevName")
                       Dim fromModule As String = name.Text
                       name.Text = "edited"
@@ -95,7 +83,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub WriteSendsTheFormAndReadShowsTheValuesWritten()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim boxes() As String = {"txtDevName", "txtAi1Name", "txtAi1MaxScal"}
                       Dim values() As String = {"PUMP7", "Flow", "50"}
                       For i As Integer = 0 To 2
@@ -133,7 +121,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub RebootRestartsTheModuleAndReadsItAgain()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim seen As List(Of String) = Dialogs.During(Sub() App.Click(frm, "tsbReboot"), DialogResult.Yes, DialogResult.OK, DialogResult.Yes)
                       Assert.Equal({"Do you want to reboot this module?", "Successfully. Reboot Module.", "Do you want to read config?"}, seen)
                       Assert.True(Ctl(Of IO.Ports.SerialPort)(frm, "SerialPort1").IsOpen)
@@ -143,7 +131,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub RealTimeClockShowsWritesAndSyncsTheModulesTime()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim read, shown, written, synced As Date
                       Dim saved As String = Nothing
                       Dialogs.During(Sub() App.Click(frm, "tsbRTC"),
@@ -172,7 +160,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub SaveFileDataDownloadsTheChosenRecordsToCsv()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim csv As String = App.TempFile(".csv")
                       Dim seen As List(Of String) = Dialogs.During(Sub() App.Click(frm, "tsmiLdData"), csv, Typed("1"), Typed("3"))
                       Assert.Equal("File '" & csv & "' save complete.", seen.Last())
@@ -187,7 +175,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub MonitorReadShowsTheLiveValues()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Assert.Empty(Dialogs.During(Sub() ModuleStub.Press(frm, "tbpMonitor", "btnMonRead")))
                       Assert.Equal("Successfully. Read value module.", Status(frm))
                       Assert.Equal("100000", Ctl(Of TextBox)(frm, "txtMaxRec").Text)
@@ -201,7 +189,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub PresetWritesATotalThatReadsBack()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim question As List(Of String) = Nothing
                       Dim total As String = Nothing
                       Dialogs.During(Sub() ModuleStub.Press(frm, "tbpMonitor", "btnPreTot"),
@@ -220,7 +208,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub AboutShowsTheModulesVersionAndSerial()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim texts() As String = Nothing
                       Dialogs.During(Sub() App.Click(frm, "tsmiAbout"),
                                      CType(Sub(f As Form)
@@ -233,7 +221,7 @@ Public Class ModuleJobTests
 
     <Fact>
     Public Sub ATestStartedWhileTheModuleUploadsGetsNoAck()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       ' The user starts Sync. Database while Upload Now still runs; the busy module
                       ' refuses it, and the upload then ends normally.
                       Dim pressTest As New Timer With {.Interval = 300}
@@ -338,7 +326,7 @@ Public Class ModuleJobTests
         Assert.False(clsFunc.TestCheckSum("8128000400001389B8"))
         ' The module takes a write only with the right checksum, and the program takes a read
         ' reply only when its checksum adds up.
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Assert.Contains("OK", frm.SendCommandREG("W", "812C00040000ABCD", 1, -1))
                       Assert.InRange(clsFunc.HexSubUInt(frm.SendCommandREG("R", "012C0004", 1, -1), 0, 4), &HABCDUI, &HABCFUI)
                   End Sub)

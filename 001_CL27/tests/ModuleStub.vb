@@ -11,6 +11,7 @@ Imports System.Windows.Forms
 '   begins with a module in its factory state, and points the program's registry at it. A
 '   watcher stops it and removes the folder when the test process ends. ModuleStub.Kill() stops
 '   it (to see a Connect fail).
+' - ModuleStub.Connected(Sub(frm) ...)  runs a test body on a started, connected program;
 ' - ModuleStub.Connect(frm)  clicks Connect and returns what the message boxes said;
 '   ModuleStub.Press(frm, "tbpMonitor", "btnMonRead") shows the tab page first, as a user must
 '   (a button on a hidden page ignores PerformClick).
@@ -95,6 +96,19 @@ Public NotInheritable Class ModuleStub
         Start()
         Return Dialogs.During(Sub() App.Click(frm, "tsbCon"), answers)
     End Function
+
+    ''' <summary>Runs body on a freshly started program that is connected to the stand-in.</summary>
+    Public Shared Sub Connected(ByVal body As Action(Of Global.CL27.frmMain))
+        Ui.Run(Sub()
+                   Dim frm As Global.CL27.frmMain = App.Start()
+                   Try
+                       Xunit.Assert.Equal({"Connect module succeeded."}, ModuleStub.Connect(frm))
+                       body(frm)
+                   Finally
+                       If Not frm.IsDisposed Then frm.Close()
+                   End Try
+               End Sub)
+    End Sub
 
     Public Shared Sub Press(ByVal frm As Global.CL27.frmMain, ByVal page As String, ByVal button As String)
         CType(App.Member(frm, "tbcMain"), TabControl).SelectedTab = CType(App.Member(frm, page), TabPage)

@@ -24,21 +24,9 @@ Public Class ModuleToolTests
     End Sub
 
     ''' <summary>Starts the program, connects it to the module, runs body, closes the program.</summary>
-    Private Shared Sub Connected(ByVal body As Action(Of frmMain))
-        Ui.Run(Sub()
-                   Dim frm As frmMain = App.Start()
-                   Try
-                       Assert.Equal({"Connect module succeeded."}, ModuleStub.Connect(frm))
-                       body(frm)
-                   Finally
-                       If Not frm.IsDisposed Then frm.Close()
-                   End Try
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub LoggingShowsSavesAndClearsTheModulesLog()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim csv As String = App.TempFile(".csv")
                       Dim log As TextBox = Ctl(Of TextBox)(frm, "txtLogging")
                       Dim seen As List(Of String) = Dialogs.During(Sub() ModuleStub.Press(frm, "tbpLogging", "btnLogging"), DialogResult.OK, csv)
@@ -56,7 +44,7 @@ Public Class ModuleToolTests
 
     <Fact>
     Public Sub UploadNowShowsTheModulesLinesAndItsResult()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Assert.Equal({"Do you want to upload data?", "Upload data is OK!"}, Dialogs.During(Sub() ModuleStub.Press(frm, "tbpMonitor", "btnUploadNow"), DialogResult.Yes))
                       Dim lines As String = Ctl(Of TextBox)(frm, "txtStateUp").Text
                       Assert.Contains("+HTTP: UPLOADING ", lines)
@@ -66,7 +54,7 @@ Public Class ModuleToolTests
 
     <Fact>
     Public Sub SyncDatabaseTestStepsToCompleteAndSavesItsLog()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim txt As String = App.TempFile(".txt")
                       Dim btnTest As Button = Ctl(Of Button)(frm, "btnTest")
                       ' The test goes on after the click, driven by the lines the module sends.
@@ -87,7 +75,7 @@ Public Class ModuleToolTests
 
     <Fact>
     Public Sub FirmwareModeRefusesAWrongPasswordAndWithTheRightOneBootsTheModuleAndEnds()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim port As IO.Ports.SerialPort = Ctl(Of IO.Ports.SerialPort)(frm, "SerialPort1")
                       Dim logged As Integer = ModuleStub.Log.Length
                       ' The box comes filled with text that is not the password.
@@ -113,7 +101,7 @@ Public Class ModuleToolTests
         Dim initial As String = Path.Combine(frmMain.GetAppPath(), "Initial.xml")
         File.WriteAllText(initial, "<ZALDEDOR><Common><Model>CL27</Model><FileType>InitialFile</FileType><Inner>ON</Inner></Common></ZALDEDOR>")
         Try
-            Connected(Sub(frm)
+            ModuleStub.Connected(Sub(frm)
                           Const tab As String = "tbpInnerCfg"
                           Ctl(Of TextBox)(frm, "txtSerialNum").Text = "4321"
                           Assert.Equal({"Successfully. Write Module."}, Dialogs.During(Sub() ModuleStub.Press(frm, tab, "btnWriteSerial")))
@@ -158,7 +146,7 @@ Public Class ModuleToolTests
 
     <Fact>
     Public Sub CheckModemShowsSignalSimBalanceAndNumber()
-        Connected(Sub(frm)
+        ModuleStub.Connected(Sub(frm)
                       Dim shown As New List(Of String)
                       ' A watcher started inside the dialog meets the dialog first (while the
                       ' modem is asked) and leaves it open; the answer box comes after.
