@@ -130,7 +130,7 @@ Public Class ConfigFileTests
                    ' The image holds neither the stop days nor the record indexes.
                    Dim notInImage() As String = {"cmbSpCH1", "cmbSpCH2", "cmbSpCH3", "cmbSpCH4", "cmbSpCH5", "cmbSpCH6", "cmbSpCH7", "txtRRecInx", "txtFRecInx"}
                    Assert.Equal(Without(before, notInImage), Without(Snapshot(frm), notInImage))
-                   Assert.Equal("S123", CType(App.Member(frm, "txtSerialNum"), TextBox).Text)
+                   Assert.Equal("S123", Ctl(Of TextBox)(frm, "txtSerialNum").Text)
                End Sub)
     End Sub
 
@@ -139,11 +139,11 @@ Public Class ConfigFileTests
         Ui.Run(Sub()
                    Dim frm As frmMain = App.Start()
                    Dim edit As Action(Of Form) = Sub(f)
-                                                     CType(App.Member(f, "txtAPN"), TextBox).Text = "internet.test"
-                                                     CType(App.Member(f, "txtUsername"), TextBox).Text = "gprs"
-                                                     CType(App.Member(f, "txtPassword"), TextBox).Text = "secret"
-                                                     CType(App.Member(f, "txtSrvFileLog"), TextBox).Text = "log.test"
-                                                     CType(App.Member(f, "msgchk"), CheckBox).Checked = True
+                                                     Ctl(Of TextBox)(f, "txtAPN").Text = "internet.test"
+                                                     Ctl(Of TextBox)(f, "txtUsername").Text = "gprs"
+                                                     Ctl(Of TextBox)(f, "txtPassword").Text = "secret"
+                                                     Ctl(Of TextBox)(f, "txtSrvFileLog").Text = "log.test"
+                                                     Ctl(Of CheckBox)(f, "msgchk").Checked = True
                                                      App.Click(f, "OK_Button")
                                                  End Sub
                    Dialogs.During(Sub() App.Click(frm, "tsmiAdv"), edit)
@@ -197,10 +197,10 @@ Public Class ConfigFileTests
                        doc.Load(initial)
                        Assert.Equal("CL27|InitialFile|1.0.1|OFF", String.Join("|", {"Model", "FileType", "Version", "Inner"}.Select(Function(t) doc.SelectSingleNode("/ZALDEDOR/Common/" & t).InnerText)))
                        ' The factory tab shows only when the file read at start says Inner ON.
-                       Dim tabs As TabControl = CType(App.Member(App.Start(), "tbcMain"), TabControl)
+                       Dim tabs As TabControl = Ctl(Of TabControl)(App.Start(), "tbcMain")
                        Assert.False(tabs.TabPages.ContainsKey("tbpInnerCfg"))
                        IO.File.WriteAllText(initial, IO.File.ReadAllText(initial).Replace(">OFF<", ">ON<"))
-                       tabs = CType(App.Member(App.Start(), "tbcMain"), TabControl)
+                       tabs = Ctl(Of TabControl)(App.Start(), "tbcMain")
                        Assert.True(tabs.TabPages.ContainsKey("tbpInnerCfg"))
                    End Sub)
         Finally
@@ -262,7 +262,7 @@ Public Class ConfigFileTests
                    Dim file As String = App.TempFile(".xml")
                    IO.File.WriteAllText(file, xml)
                    Assert.Equal({"Can't Open File"}, Dialogs.During(Sub() App.Click(frm, "tsmiOpen"), file))
-                   Assert.Equal(status, CType(App.Member(frm, "ToolStripStatusLabel3"), ToolStripItem).Text)
+                   Assert.Equal(status, Ctl(Of ToolStripItem)(frm, "ToolStripStatusLabel3").Text)
                    Assert.Equal("kept", frm.dataCfg.DeviceName)
                End Sub)
     End Sub

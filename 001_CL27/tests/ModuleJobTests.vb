@@ -10,22 +10,9 @@ Imports CL27
 ''' </summary>
 Public Class ModuleJobTests
 
-    Private Shared Function Ctl(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return CType(App.Member(owner, name), T)
-    End Function
-
     Private Shared Function Status(ByVal frm As frmMain) As String
         Return Ctl(Of ToolStripStatusLabel)(frm, "ToolStripStatusLabel3").Text
     End Function
-
-    ''' <summary>Lets the program's timers run for a while, as a user waiting does.</summary>
-    Private Shared Sub Pump(ByVal ms As Integer)
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
 
     ''' <summary>An answer for an input box: types text and presses OK.</summary>
     Private Shared Function Typed(ByVal text As String) As Action(Of Form)
@@ -35,7 +22,7 @@ Public Class ModuleJobTests
                End Sub
     End Function
 
-    ''' <summary>Starts the program, connects it (no setter may complain), runs body, closes it.</summary>
+    ''' <summary>Connect shows only its own message (no setter may complain).</summary>
     <Fact>
     Public Sub ConnectFillsTheFormFromTheModuleAndDisconnectClosesThePort()
         ModuleStub.Connected(Sub(frm)

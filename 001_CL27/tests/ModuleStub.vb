@@ -111,7 +111,7 @@ Public NotInheritable Class ModuleStub
     End Sub
 
     Public Shared Sub Press(ByVal frm As Global.CL27.frmMain, ByVal page As String, ByVal button As String)
-        CType(App.Member(frm, "tbcMain"), TabControl).SelectedTab = CType(App.Member(frm, page), TabPage)
+        Ctl(Of TabControl)(frm, "tbcMain").SelectedTab = Ctl(Of TabPage)(frm, page)
         App.Click(frm, button)
     End Sub
 End Class

@@ -10,20 +10,6 @@ Imports CL27
 ''' </summary>
 Public Class ModuleToolTests
 
-    Private Shared Function Ctl(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Return CType(App.Member(owner, name), T)
-    End Function
-
-    ''' <summary>Lets the program's timers run, as a user waiting does, until done or 30 s pass.</summary>
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim until As Date = Date.Now.AddSeconds(30)
-        Do Until done() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
-    ''' <summary>Starts the program, connects it to the module, runs body, closes the program.</summary>
     <Fact>
     Public Sub LoggingShowsSavesAndClearsTheModulesLog()
         ModuleStub.Connected(Sub(frm)
@@ -60,7 +46,7 @@ Public Class ModuleToolTests
                       ' The test goes on after the click, driven by the lines the module sends.
                       Dim seen As List(Of String) = Dialogs.During(Sub()
                                                                        ModuleStub.Press(frm, "tbpTest", "btnTest")
-                                                                       WaitFor(Function() btnTest.Enabled)
+                                                                       Pump(30000, Function() btnTest.Enabled)
                                                                    End Sub, DialogResult.Yes, DialogResult.OK, DialogResult.Yes, txt)
                       Assert.Equal({"Do you want to sync database?", "OK! Sync. Database complete.", "Do you want to save Test File?"}, seen.Take(3))
                       Assert.Equal("Save Test File Successfully.", seen.Last())
@@ -194,7 +180,7 @@ Public Class ModuleToolTests
                        tmr.Interval = 50
                        Dim seen As List(Of String) = Dialogs.During(Sub()
                                                                         tmr.Enabled = True
-                                                                        WaitFor(Function() Not tmr.Enabled)
+                                                                        Pump(30000, Function() Not tmr.Enabled)
                                                                     End Sub, DialogResult.OK, DialogResult.No)
                        Assert.Equal({result, "Do you want to save Test File?"}, seen)
                        Assert.Equal(pictures, String.Concat({"picStGPRS", "picStServ", "picStUp"}.Select(Function(p) If(Ctl(Of PictureBox)(frm, p).Image Is Nothing, "0", "1"))))

@@ -13,17 +13,17 @@ Public Class StartTests
                    Dim frm As frmMain = App.Start()
                    Try
                        ' The Record, Appointment and Alarm tabs hold the controls Part 3 lays out.
-                       Dim tbcMain As TabControl = CType(App.Member(frm, "tbcMain"), TabControl)
-                       Assert.Contains(CType(App.Member(frm, "tbpAlarm"), TabPage), tbcMain.TabPages.Cast(Of TabPage)())
-                       Assert.Equal(6, CType(App.Member(frm, "tbcAlarm"), TabControl).TabPages.Count)
-                       Assert.Equal(16, CType(App.Member(frm, "dgvRecps"), DataGridView).RowCount)
-                       Assert.Equal(24, CType(App.Member(frm, "clbRecApp"), CheckedListBox).Items.Count)
-                       Assert.Equal(2, CType(App.Member(frm, "cmbSpCH7"), ComboBox).Items.Count)
+                       Dim tbcMain As TabControl = Ctl(Of TabControl)(frm, "tbcMain")
+                       Assert.Contains(Ctl(Of TabPage)(frm, "tbpAlarm"), tbcMain.TabPages.Cast(Of TabPage)())
+                       Assert.Equal(6, Ctl(Of TabControl)(frm, "tbcAlarm").TabPages.Count)
+                       Assert.Equal(16, Ctl(Of DataGridView)(frm, "dgvRecps").RowCount)
+                       Assert.Equal(24, Ctl(Of CheckedListBox)(frm, "clbRecApp").Items.Count)
+                       Assert.Equal(2, Ctl(Of ComboBox)(frm, "cmbSpCH7").Items.Count)
                        ' Disconnected: Connect and the file buttons work, the module buttons wait.
-                       Assert.Equal("Connect", CType(App.Member(frm, "tsbCon"), ToolStripButton).Text)
-                       Assert.True(CType(App.Member(frm, "tsbOpen"), ToolStripButton).Enabled)
+                       Assert.Equal("Connect", Ctl(Of ToolStripButton)(frm, "tsbCon").Text)
+                       Assert.True(Ctl(Of ToolStripButton)(frm, "tsbOpen").Enabled)
                        For Each name As String In {"tsbWrite", "tsbRead", "tsbReboot", "tsbRTC", "tsbChkMdm"}
-                           Assert.False(CType(App.Member(frm, name), ToolStripButton).Enabled, name)
+                           Assert.False(Ctl(Of ToolStripButton)(frm, name).Enabled, name)
                        Next
                    Finally
                        frm.Close()

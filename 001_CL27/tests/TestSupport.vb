@@ -13,6 +13,8 @@ Imports System.Windows.Forms
 '   My.Application does and shows it, so frmMain_Load runs (Initial.xml is read).
 ' - App.Member(obj, "name")  reads a Friend or Private member (controls, dialogs, fields) of the
 '   program's classes; App.Click(obj, "tsmiSave")  clicks a menu item or button as a user does.
+' - Ctl(Of TextBox)(frm, "txtPath")  is App.Member typed; Pump(ms[, done])  lets the program's
+'   timers run, as a user waiting does, for ms or until done() is true.
 ' - Dialogs.During(action, answers...)  runs action while a timer answers each modal window that
 '   opens, in order: a String answers a file dialog (typed into its file-name box, then
 '   Open/Save pressed); a DialogResult presses that button of a message box; an Action(Of Form)
@@ -103,6 +105,20 @@ Public NotInheritable Class App
     End Sub
 End Class
 
+Public Module TestHelpers
+    Public Function Ctl(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return CType(App.Member(owner, name), T)
+    End Function
+
+    Public Sub Pump(ByVal ms As Integer, Optional ByVal done As Func(Of Boolean) = Nothing)
+        Dim until As Date = Date.Now.AddMilliseconds(ms)
+        Do Until Date.Now > until OrElse (done IsNot Nothing AndAlso done())
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+End Module
+
 Public NotInheritable Class Dialogs
     Public Shared Function During(ByVal action As Action, ByVal ParamArray answers() As Object) As List(Of String)
         Dim seen As New List(Of String)
@@ -129,8 +145,8 @@ Public NotInheritable Class Dialogs
     Private Shared Sub Answer(ByVal f As Form, ByVal isBox As Boolean, ByVal ans As Object)
         Dim owner As Object = If(f.GetType().Name = "DialogForm", App.Member(f, "owner"), Nothing)
         If TypeOf ans Is String AndAlso TypeOf owner Is FileDialog Then
-            CType(App.Member(owner, "fileNameComboBox"), ComboBox).Text = CStr(ans)
-            CType(App.Member(owner, "openSaveButton"), Button).PerformClick()
+            Ctl(Of ComboBox)(owner, "fileNameComboBox").Text = CStr(ans)
+            Ctl(Of Button)(owner, "openSaveButton").PerformClick()
         ElseIf TypeOf ans Is Action(Of Form) Then
             CType(ans, Action(Of Form))(f)
         ElseIf TypeOf ans Is DialogResult Then
