@@ -169,12 +169,16 @@ class Module:
         """Fraction of range (0..1) on analog input k at a device time: a slow wave per input."""
         return 0.5 + 0.4 * math.sin(2 * math.pi * dev_t / 3600 + 1.3 * k)
 
-    def ai_scale(self, k):
+    def ai_value(self, k, dev_t):
+        """Analog input k in its scale (MaxScale, MinScale); a scale of zero width counts as 0..1."""
         hi, lo = f32(self.blocks[0x10 + k], 4), f32(self.blocks[0x10 + k], 8)
-        return (hi, lo) if hi != lo else (1.0, 0.0)
+        if hi == lo:
+            hi, lo = 1.0, 0.0
+        return lo + (hi - lo) * self.ai(k, dev_t)
 
-    def di_mult(self, k):
-        return f32(self.blocks[0x29 + k], 28) or 1.0
+    def di_value(self, k, host_t=None):
+        """Total pulses on counter input k times its multiplier."""
+        return self.total(k, host_t) * (f32(self.blocks[0x29 + k], 28) or 1.0)
 
     def csq(self):
         return 12 + int(8 * (0.5 + 0.5 * math.sin(time.time() / 300)))
@@ -185,13 +189,9 @@ class Module:
             return bytes([t.year - 2009, t.month, t.day, (t.weekday() + 1) % 7, t.hour, t.minute, t.second])[:size].ljust(size, b"\0")
         if blk == 0x2B:
             dev_t = self.dev_time()
-            raw, val = [], []
-            for k in range(4):
-                f = self.ai(k, dev_t)
-                hi, lo = self.ai_scale(k)
-                raw.append(int(f * 4095))
-                val.append(lo + (hi - lo) * f)
-            di = [self.total(k) * self.di_mult(k) for k in range(2)]
+            raw = [int(self.ai(k, dev_t) * 4095) for k in range(4)]
+            val = [self.ai_value(k, dev_t) for k in range(4)]
+            di = [self.di_value(k) for k in range(2)]
             d = struct.pack(">4H4f2f2I", *raw, *val, *di, self.front() - self.rear(), CAPACITY)
         elif blk == 0x2C:
             d = struct.pack(">II", self.rear(), self.front())
@@ -205,8 +205,7 @@ class Module:
         mem = bytearray(self.regs.get(a, 0) for a in range(addr, addr + n))
         live = {0x128: struct.pack(">I", self.total(0)), 0x12C: struct.pack(">I", self.total(1)),
                 0x150: struct.pack(">f", self.csq()),
-                0x170: struct.pack(">f", self.total(0) * self.di_mult(0)),
-                0x174: struct.pack(">f", self.total(1) * self.di_mult(1))}
+                0x170: struct.pack(">f", self.di_value(0)), 0x174: struct.pack(">f", self.di_value(1))}
         for a, b in live.items():
             for j, x in enumerate(b):
                 if addr <= a + j < addr + n:
@@ -229,14 +228,8 @@ class Module:
         for i in range(start, stop):
             dev_t = r["anchor_dev"] + (i - r["anchor_idx"]) * iv
             host_t = r["anchor_host"] + (i - r["anchor_idx"]) * iv
-            vals = []
-            for kind, k, _, point in cols:
-                if kind == "ai":
-                    hi, lo = self.ai_scale(k)
-                    v = lo + (hi - lo) * self.ai(k, dev_t)
-                else:
-                    v = self.total(k, host_t) * self.di_mult(k)
-                vals.append("%.*f" % (min(point, 3), v))
+            vals = ["%.*f" % (min(point, 3), self.ai_value(k, dev_t) if kind == "ai" else self.di_value(k, host_t))
+                    for kind, k, _, point in cols]
             lines.append(",".join([str(i), self.stamp(dev_t)] + vals))
         return "\r\n".join(lines) + "\r\n"
 

@@ -24,6 +24,7 @@ import fcntl
 import json
 import os
 import re
+import shutil
 import sys
 import time
 import urllib.parse
@@ -83,11 +84,7 @@ class Store:
         for m in list(group["messages"]):
             if m["ID"] == mid:
                 group["messages"].remove(m)
-                folder = os.path.join(self.folder, "files", mid)
-                for name in os.listdir(folder) if os.path.isdir(folder) else []:
-                    os.remove(os.path.join(folder, name))
-                if os.path.isdir(folder):
-                    os.rmdir(folder)
+                shutil.rmtree(os.path.join(self.folder, "files", mid), ignore_errors=True)
                 return 1
         return 0
 
