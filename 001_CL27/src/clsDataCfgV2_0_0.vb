@@ -491,20 +491,27 @@ Public Class clsDataCfgV2_0_0
                     .Alarm(1).AlarmEnable = CBool(ReadTag(EditArr(strArr, 3, "AlarmEnable1")))
                     .Alarm(1).OnRelayAlarm = CBool(ReadTag(EditArr(strArr, 3, "RelayControl1")))
                     .Alarm(1).FilTM = CByte(ReadTag(EditArr(strArr, 3, "FilterTimeout")))
-                    .Alarm(1).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi1")))
-                    .Alarm(1).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow1")))
-                    .Alarm(1)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi1")))
-                    .Alarm(1).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow1")))
+                    ' An alarm holds the setpoint and hysteresis of its own direction only.
+                    If .Alarm(1).ArmType = clsAlarm.enmArmType.High Then
+                        .Alarm(1).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi1")))
+                        .Alarm(1)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi1")))
+                    Else
+                        .Alarm(1).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow1")))
+                        .Alarm(1).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow1")))
+                    End If
                     .Alarm(1).MsgArm = ReadTag(EditArr(strArr, 3, "MessageAlarm1"))
                     .Alarm(1).MsgNor = ReadTag(EditArr(strArr, 3, "MessageNormal1"))
 
                     .Alarm(2).ArmType = CType([Enum].Parse(GetType(clsAlarm.enmArmType), ReadTag(EditArr(strArr, 3, "AlarmType2"))), clsAlarm.enmArmType)
                     .Alarm(2).AlarmEnable = CBool(ReadTag(EditArr(strArr, 3, "AlarmEnable2")))
                     .Alarm(2).OnRelayAlarm = CBool(ReadTag(EditArr(strArr, 3, "RelayControl2")))
-                    .Alarm(2).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi2")))
-                    .Alarm(2).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow2")))
-                    .Alarm(2)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi2")))
-                    .Alarm(2).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow2")))
+                    If .Alarm(2).ArmType = clsAlarm.enmArmType.High Then
+                        .Alarm(2).SetpointHi = CSng(ReadTag(EditArr(strArr, 3, "SetpointHi2")))
+                        .Alarm(2)(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisHi2")))
+                    Else
+                        .Alarm(2).SetpointLow = CSng(ReadTag(EditArr(strArr, 3, "SetpointLow2")))
+                        .Alarm(2).HysterLow(clsAlarm.enmHysMode.Direct) = CSng(ReadTag(EditArr(strArr, 3, "HysteresisLow2")))
+                    End If
                     .Alarm(2).MsgArm = ReadTag(EditArr(strArr, 3, "MessageAlarm2"))
                     .Alarm(2).MsgNor = ReadTag(EditArr(strArr, 3, "MessageNormal2"))
                 End With

@@ -9,7 +9,13 @@ Public Class frmAbout
     End Sub
 
     Private Sub llbWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbWeb.LinkClicked
-        System.Diagnostics.Process.Start(e.Link.LinkData.ToString)
+        ' Mono's shell execute on Linux never hands an address to xdg-open, so there the link is
+        ' given to xdg-open itself, as an http address.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://" & e.Link.LinkData.ToString)
+        Else
+            System.Diagnostics.Process.Start(e.Link.LinkData.ToString)
+        End If
 
     End Sub
 

@@ -107,7 +107,7 @@ Public Class ConfigFileTests
                    Assert.Contains("Save File Successfully.", Dialogs.During(Sub() App.Click(frm, "tsmiSave"), file))
 
                    frm = App.Start()
-                   Assert.Contains("Successful Load File Complete.", Dialogs.During(Sub() App.Click(frm, "tsmiOpen"), file))
+                   Assert.Equal({"Successful Load File Complete."}, Dialogs.During(Sub() App.Click(frm, "tsmiOpen"), file))
                    ' The serial number is not part of the XML file.
                    Assert.Equal(Without(before, "txtSerialNum"), Without(Snapshot(frm), "txtSerialNum"))
                End Sub)
@@ -158,9 +158,8 @@ Public Class ConfigFileTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub ViewHelpHandsTheShippedPdfToTheViewer()
-        ' A stand-in opener on PATH records the file it is asked to open.
+    ''' <summary>Runs a job with a stand-in xdg-open first on PATH; returns what it was asked to open.</summary>
+    Private Shared Function OpenedDuring(ByVal job As Action(Of frmMain)) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "cl27-opener-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim opened As String = Path.Combine(dir, "opened")
@@ -170,20 +169,36 @@ Public Class ConfigFileTests
         Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", dir & ":" & oldPath)
         Try
-            Ui.Run(Sub()
-                       Dim frm As frmMain = App.Start()
-                       Assert.Empty(Dialogs.During(Sub() App.Click(frm, "tsmiViewHelp")))
-                   End Sub)
+            Ui.Run(Sub() job(App.Start()))
             For i As Integer = 1 To 50
                 If IO.File.Exists(opened) Then Exit For
                 Threading.Thread.Sleep(100)
             Next
-            Dim pdf As String = IO.File.ReadAllText(opened)
-            Assert.Equal(Path.Combine(frmMain.GetAppPath(), "Help", "CL27 Utility.pdf"), pdf)
-            Assert.StartsWith("%PDF-", IO.File.ReadAllText(pdf))
+            Return IO.File.ReadAllText(opened)
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
+    End Function
+
+    <Fact>
+    Public Sub ViewHelpHandsTheShippedPdfToTheViewer()
+        Dim pdf As String = OpenedDuring(Sub(frm) Assert.Empty(Dialogs.During(Sub() App.Click(frm, "tsmiViewHelp"))))
+        Assert.Equal(Path.Combine(frmMain.GetAppPath(), "Help", "CL27 Utility.pdf"), pdf)
+        Assert.StartsWith("%PDF-", IO.File.ReadAllText(pdf))
+    End Sub
+
+    <Fact>
+    Public Sub AboutsWebLinkReachesTheBrowserAndTheProgramStaysUp()
+        Dim url As String = OpenedDuring(Sub(frm)
+                                             Dim clickLink As Action(Of Form) = Sub(f)
+                                                                                    Dim llb As LinkLabel = Ctl(Of LinkLabel)(f, "llbWeb")
+                                                                                    GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(llb, {New LinkLabelLinkClickedEventArgs(llb.Links(0))})
+                                                                                    f.DialogResult = DialogResult.OK
+                                                                                End Sub
+                                             Assert.Equal({"About " & frmMain.ProgramName}, Dialogs.During(Sub() App.Click(frm, "tsmiAbout"), clickLink))
+                                             Assert.True(frm.Visible)
+                                         End Sub)
+        Assert.Equal("http://www.abc.example", url)
     End Sub
 
     <Fact>
