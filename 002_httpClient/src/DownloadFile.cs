@@ -89,6 +89,7 @@ namespace httpClient
             }
             catch (System.NotSupportedException notsupported)
             {
+                writeFile.Close();
                 throw notsupported;
             }
 
@@ -101,6 +102,7 @@ namespace httpClient
             }
             catch (Exception e)
             {
+                writeFile.Close();
                 throw e;
             }//try catch End
 
@@ -113,22 +115,33 @@ namespace httpClient
             }
             catch (Exception e)
             {
+                writeFile.Close();
+                Resp.Close();
                 throw e;
             }
 
             int readCount = 0;
 
             // Loop ในส่วนของการเขียน ถึงเท่าไร
-            do
+            try
             {
-                readCount = readDataFormStream(ref downloadStream, ref readBuffer, writeAsyncCallback);
-                // A count of 0 marks the end of the body and ends the loop.
-                if (readCount > 0)
+                do
                 {
-                    writeFile.Write(readBuffer, 0, readCount);
-                }
+                    readCount = readDataFormStream(ref downloadStream, ref readBuffer, writeAsyncCallback);
+                    // A count of 0 marks the end of the body and ends the loop.
+                    if (readCount > 0)
+                    {
+                        writeFile.Write(readBuffer, 0, readCount);
+                    }
 
-            } while (readCount > 0);// while write data
+                } while (readCount > 0);// while write data
+            }
+            catch
+            {
+                writeFile.Close();
+                Resp.Close();
+                throw;
+            }
 
             // close stream
             writeFile.Close();
@@ -139,8 +152,8 @@ namespace httpClient
         }
 
         /// <summary>
-        /// Same steps as the overload above; before rethrowing, each failure drops its references
-        /// to the callback and buffer.
+        /// Same steps as the overload above; before rethrowing, each failure closes what is open,
+        /// and those before the read also drop their references to the callback and buffer.
         /// </summary>
         public bool Download(Uri url, string filename, updateLabel updateFunc)
         {
@@ -172,6 +185,7 @@ namespace httpClient
             }
             catch (System.NotSupportedException notsupported)
             {
+                writeFile.Close();
                 writeAsyncCallback = null;
                 readBuffer = null;
                 throw notsupported;
@@ -184,6 +198,7 @@ namespace httpClient
             }
             catch (Exception e)
             {
+                writeFile.Close();
                 writeAsyncCallback = null;
                 readBuffer = null;
 
@@ -199,6 +214,8 @@ namespace httpClient
             }
             catch (Exception e)
             {
+                writeFile.Close();
+                Resp.Close();
                 writeAsyncCallback = null;
                 readBuffer = null;
 
@@ -208,15 +225,24 @@ namespace httpClient
             int readCount = 0;
 
             // Loop ในส่วนของการเขียน ถึงเท่าไร
-            do
+            try
             {
-                readCount = readDataFormStream(ref downloadStream, ref readBuffer, writeAsyncCallback);
-                if (readCount > 0)
+                do
                 {
-                    writeFile.Write(readBuffer, 0, readCount);
-                }
+                    readCount = readDataFormStream(ref downloadStream, ref readBuffer, writeAsyncCallback);
+                    if (readCount > 0)
+                    {
+                        writeFile.Write(readBuffer, 0, readCount);
+                    }
 
-            } while (readCount > 0);// while write data
+                } while (readCount > 0);// while write data
+            }
+            catch
+            {
+                writeFile.Close();
+                Resp.Close();
+                throw;
+            }
 
             // close stream
             writeFile.Close();
