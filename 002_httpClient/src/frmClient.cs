@@ -1681,7 +1681,7 @@ namespace httpClient
         /// <summary>
         /// Returns the second ':'-field of each comma-separated entry, which is the save name.
         /// Example: "f1.bin:fw.bin:400:1A2B,c1.cfg:set.cfg:80:0F" gives { "fw.bin", "set.cfg" }.
-        /// Every entry must contain a ':', or array2[1] throws IndexOutOfRangeException. An empty
+        /// Every non-empty entry must contain a ':', or array2[1] throws IndexOutOfRangeException. An empty
         /// Attach counts as one empty entry.
         /// </summary>
         private string[] extractAttachInfo(string attachInfo)
@@ -1696,7 +1696,7 @@ namespace httpClient
             {
                 string text = array[i];
                 array2 = text.Split(separator2);
-                string text2 = array2[1];
+                string text2 = (text == string.Empty) ? string.Empty : array2[1];
                 array3[i] = text2;
             }
             return array3;
@@ -2703,8 +2703,8 @@ namespace httpClient
                     clearProcessStatus();
                     return;
                 }
+                MessageBox.Show("Deleting message have been completed.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             }
-            MessageBox.Show("Deleting message have been completed.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             activeMouseCursor();
             clearProcessStatus();
         }
@@ -2907,8 +2907,8 @@ namespace httpClient
                     clearProcessStatus();
                     return;
                 }
+                MessageBox.Show("Deleting message have been completed.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             }
-            MessageBox.Show("Deleting message have been completed.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
             activeMouseCursor();
             clearProcessStatus();
         }
