@@ -1,5 +1,6 @@
 using System.IO;
 using System.Linq;
+using System.Net;
 using System.Windows.Forms;
 using Xunit;
 
@@ -77,6 +78,15 @@ namespace httpClient.Tests
                 s.Click("tspBtnDelete");
                 Assert.Equal(new[] { "Question: Are you sure you want to delete this message?", Done }, s.Boxes);
                 Assert.Equal(Tree.Replace("    LOG: Pending\n      ATTACH: log.bin\n", ""), s.Tree);
+                // LOG2 is deleted elsewhere while the window still lists it: the server deletes none.
+                s.Stub("post", "--group", "G1", "--serial", "SN001", "--title", "LOG2", "--file", s.Write("b.bin", new byte[] { 1 }));
+                s.Field<Button>("btnRefresh").PerformClick();
+                s.Select("Pump A", "INBOX", "LOG2");
+                WebClient other = new WebClient();
+                other.Headers[HttpRequestHeader.ContentType] = "application/x-www-form-urlencoded";
+                other.UploadString("http://127.0.0.1:" + s.Port + "/wis/message.php", "mode=DELMSG&Wisserv=CL27&GroupName=G1&GroupKey=K1&MessageID=2");
+                s.Click("tspBtnDelete");
+                Assert.Equal(new[] { "Question: Are you sure you want to delete this message?", Done, "Question: Are you sure you want to delete this message?" }, s.Boxes);
             }
         }
 
@@ -93,6 +103,9 @@ namespace httpClient.Tests
                 s.Click("deleteAllTsmInboxMsg");
                 Assert.Equal(new[] { "Question: Are you sure you want to delete all message in INBOX?", Done }, s.Boxes);
                 Assert.Equal(Tree.Replace("    LOG: Pending\n      ATTACH: log.bin\n", "").Replace("Station two\n  INBOX\n", "Station two\n  INBOX\n    LOG3: Pending\n      ATTACH: c.bin\n"), s.Tree);
+                s.Select("Pump A", "INBOX");
+                s.Click("deleteAllTsmInboxMsg");
+                Assert.Equal(new[] { "Question: Are you sure you want to delete all message in INBOX?", "Message Selection Information: Please selecte message which would be delete." }, s.Boxes.Skip(2));
             }
         }
 
@@ -114,6 +127,13 @@ namespace httpClient.Tests
                 s.Click("downloadTsmDownload");
                 Assert.Equal(log, File.ReadAllBytes(s.SavePath));
                 Assert.Equal(Enumerable.Repeat("Downloading File Information.: Download complete.", 2), s.Boxes);
+                // The server has lost the file: the failed download must not keep the save file open.
+                s.SavePath = Path.Combine(s.Data, "lost.bin");
+                Directory.Delete(Path.Combine(s.Data, "files"), true);
+                s.Select("Pump A", "INBOX", "LOG: 20", "ATTACH");
+                s.Click("downloadTsmDownload");
+                Assert.Contains("404", s.Boxes[2]);
+                File.Open(s.SavePath, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose();
             }
         }
 
