@@ -1043,15 +1043,15 @@ namespace httpClient
         /// </summary>
         private void tmrProcess_Tick(object sender, EventArgs e)
         {
-            int num = tsmProgress.Value;
+            int barValue = tsmProgress.Value;
             if (TmrCount < progressVal)
             {
                 ProgessStatus = false;
                 TmrCount++;
-                num += step;
-                if (num < tsmProgress.Maximum)
+                barValue += step;
+                if (barValue < tsmProgress.Maximum)
                 {
-                    tsmProgress.Value = num;
+                    tsmProgress.Value = barValue;
                     return;
                 }
                 ProgessStatus = true;
@@ -1181,8 +1181,7 @@ namespace httpClient
         /// </summary>
         private string getPath()
         {
-            string text = Path + "/" + "message.php";
-            return text;
+            return Path + "/" + mMessagePath;
         }
 
         private string getPort()
