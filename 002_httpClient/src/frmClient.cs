@@ -1291,17 +1291,16 @@ namespace httpClient
         /// </summary>
         private bool deleteMessage(string[] msgID)
         {
-            bool flag = false;
-            int num = 0;
-            int num2;
-            for (num2 = 0; num2 < msgID.Length; num2++)
+            bool deleted = false;
+            int selectedCount = 0;
+            for (int i = 0; i < msgID.Length; i++)
             {
-                if (msgID[num2] != string.Empty)
+                if (msgID[i] != string.Empty)
                 {
-                    num++;
+                    selectedCount++;
                 }
             }
-            if (num == 0)
+            if (selectedCount == 0)
             {
                 MessageBox.Show("Please selecte message which would be delete.", "Message Selection Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                 return false;
@@ -1314,22 +1313,22 @@ namespace httpClient
             string groupKey = getGroupKey();
             try
             {
-                flag = mCmdObj.deleteMessage(msgID, serverName, path, port, wisserveSerial, groupName, groupKey);
+                deleted = mCmdObj.deleteMessage(msgID, serverName, path, port, wisserveSerial, groupName, groupKey);
             }
             catch (Exception ex)
             {
                 throw ex;
             }
-            if (!flag)
+            if (!deleted)
             {
                 return false;
             }
-            return flag;
+            return deleted;
         }
 
         private bool deleteMessage(string msgID)
         {
-            bool flag = false;
+            bool deleted = false;
             string serverName = getServerName();
             string path = getPath();
             string port = getPort();
@@ -1338,17 +1337,17 @@ namespace httpClient
             string groupKey = getGroupKey();
             try
             {
-                flag = mCmdObj.deleteMessage(msgID, serverName, path, port, wisserveSerial, groupName, groupKey);
+                deleted = mCmdObj.deleteMessage(msgID, serverName, path, port, wisserveSerial, groupName, groupKey);
             }
             catch (Exception ex)
             {
                 throw ex;
             }
-            if (!flag)
+            if (!deleted)
             {
                 return false;
             }
-            return flag;
+            return deleted;
         }
 
         private List<device> getDeviceListFromServer(string deviceModel, string serialNumber)
@@ -1373,13 +1372,13 @@ namespace httpClient
         }
 
         /// <summary>
-        /// Collects the messages of every device into one list. list2 holds the last reply. Its
+        /// Collects the messages of every device into one list. reply holds the last reply. Its
         /// items are copied before it is cleared, so clearing does not touch the result.
         /// </summary>
         private List<Message> getMessageForAll(List<device> lstDev, ref Command cmdObj)
         {
-            List<Message> list = new List<Message>();
-            List<Message> list2 = null;
+            List<Message> messages = new List<Message>();
+            List<Message> reply = null;
             bool success = false;
             string serverName = getServerName();
             string path = getPath();
@@ -1389,24 +1388,24 @@ namespace httpClient
             string groupKey = getGroupKey();
             for (int i = 0; i < lstDev.Count; i++)
             {
-                device val = lstDev[i];
+                device dev = lstDev[i];
                 try
                 {
-                    list2 = cmdObj.getMessageList(string.Empty, val.Model, val.SerialNumber, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
+                    reply = cmdObj.getMessageList(string.Empty, dev.Model, dev.SerialNumber, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
                 }
                 catch (Exception ex)
                 {
-                    list = null;
+                    messages = null;
                     throw ex;
                 }
-                for (int j = 0; j < list2.Count; j++)
+                for (int j = 0; j < reply.Count; j++)
                 {
-                    Message item = list2[j];
-                    list.Add(item);
+                    Message item = reply[j];
+                    messages.Add(item);
                 }
             }
-            list2?.Clear();
-            return list;
+            reply?.Clear();
+            return messages;
         }
 
         /// <summary>
@@ -1415,14 +1414,13 @@ namespace httpClient
         /// </summary>
         private List<Message> getMessageForDevice(List<device> lstDev, ref Command cmdObj)
         {
-            List<Message> list = new List<Message>();
-            int num = 0;
+            List<Message> messages = new List<Message>();
+            int devIndex = 0;
             bool success = false;
-            num = 0;
-            while (num < lstDev.Count)
+            while (devIndex < lstDev.Count)
             {
-                device val = lstDev[num];
-                List<Message> list2 = null;
+                device dev = lstDev[devIndex];
+                List<Message> reply = null;
                 string serverName = getServerName();
                 string path = getPath();
                 string port = getPort();
@@ -1431,22 +1429,22 @@ namespace httpClient
                 string groupKey = getGroupKey();
                 try
                 {
-                    list2 = cmdObj.getMessageList(string.Empty, val.Model, val.SerialNumber, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
+                    reply = cmdObj.getMessageList(string.Empty, dev.Model, dev.SerialNumber, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
                 }
                 catch (Exception ex)
                 {
-                    list = null;
+                    messages = null;
                     throw ex;
                 }
-                for (int i = 0; i < list2.Count; i++)
+                for (int i = 0; i < reply.Count; i++)
                 {
-                    Message item = list2[i];
-                    list.Add(item);
+                    Message item = reply[i];
+                    messages.Add(item);
                 }
-                list2.Clear();
-                num++;
+                reply.Clear();
+                devIndex++;
             }
-            return list;
+            return messages;
         }
 
         /// <summary>
@@ -1454,9 +1452,9 @@ namespace httpClient
         /// </summary>
         private List<Message> getMessageForDevice(string dev, string serialNum, ref Command cmdObj)
         {
-            List<Message> list = new List<Message>();
+            List<Message> messages = new List<Message>();
             bool success = false;
-            List<Message> list2 = null;
+            List<Message> reply = null;
             string serverName = getServerName();
             string path = getPath();
             string port = getPort();
@@ -1465,20 +1463,20 @@ namespace httpClient
             string groupKey = getGroupKey();
             try
             {
-                list2 = cmdObj.getMessageList(string.Empty, dev, serialNum, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
+                reply = cmdObj.getMessageList(string.Empty, dev, serialNum, serverName, path, port, wisserveSerial, groupName, groupKey, ref success);
             }
             catch (Exception ex)
             {
-                list = null;
+                messages = null;
                 throw ex;
             }
-            for (int i = 0; i < list2.Count; i++)
+            for (int i = 0; i < reply.Count; i++)
             {
-                Message item = list2[i];
-                list.Add(item);
+                Message item = reply[i];
+                messages.Add(item);
             }
-            list2.Clear();
-            return list;
+            reply.Clear();
+            return messages;
         }
 
         /// <summary>
@@ -1491,16 +1489,16 @@ namespace httpClient
             {
                 return null;
             }
-            List<Message> list = null;
+            List<Message> messages = null;
             if (serialNum == string.Empty)
             {
-                list = getMessageForAll(lstDev, ref mCmdObj);
+                messages = getMessageForAll(lstDev, ref mCmdObj);
             }
             else
             {
-                list = getMessageForDevice(devModel, serialNum, ref mCmdObj);
+                messages = getMessageForDevice(devModel, serialNum, ref mCmdObj);
             }
-            return list;
+            return messages;
         }
 
         /// <summary>
@@ -1560,9 +1558,9 @@ namespace httpClient
             {
                 mLstMsg = getMessageListFromServer(mLstDev, deviceModel, serialNumber);
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                throw ex2;
+                throw ex;
             }
         }
 
@@ -1619,9 +1617,9 @@ namespace httpClient
             {
                 refreshTreeview(deviceName, deviceSerial);
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                MessageBox.Show(ex2.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
             }
             clearProcessStatus();
             refreshMainMenu();
@@ -1642,26 +1640,25 @@ namespace httpClient
             List<Message> list = new List<Message>();
             for (int i = 0; i < mLstMsg.Count; i++)
             {
-                Message val = mLstMsg[i];
-                string text;
-                if ((text = direction) != null)
+                Message msg = mLstMsg[i];
+                if (direction != null)
                 {
-                    if (!(text == "DEVICE"))
+                    if (!(direction == "DEVICE"))
                     {
-                        if (!(text == "UTIL"))
+                        if (!(direction == "UTIL"))
                         {
                             continue;
                         }
-                        if (val.Source.ToUpper() != "UTIL")
+                        if (msg.Source.ToUpper() != "UTIL")
                         {
                             continue;
                         }
                     }
-                    else if (!(val.destination.ToUpper() == "UTIL"))
+                    else if (!(msg.destination.ToUpper() == "UTIL"))
                     {
                         continue;
                     }
-                    list.Add(val);
+                    list.Add(msg);
                 }
             }
             return list;
@@ -1672,9 +1669,7 @@ namespace httpClient
         /// </summary>
         private List<Message> getMessageInformation(string direction, string serialNumber)
         {
-            List<Message> result = null;
-            result = getMessage(direction);
-            return result;
+            return getMessage(direction);
         }
 
         /// <summary>
