@@ -1675,25 +1675,25 @@ namespace httpClient
         /// <summary>
         /// Returns the second ':'-field of each comma-separated entry, which is the save name.
         /// Example: "f1.bin:fw.bin:400:1A2B,c1.cfg:set.cfg:80:0F" gives { "fw.bin", "set.cfg" }.
-        /// Every non-empty entry must contain a ':', or array2[1] throws IndexOutOfRangeException. An empty
+        /// Every non-empty entry must contain a ':', or fields[1] throws IndexOutOfRangeException. An empty
         /// Attach counts as one empty entry.
         /// </summary>
         private string[] extractAttachInfo(string attachInfo)
         {
-            string[] array = null;
-            string[] array2 = null;
-            char[] separator = new char[1] { ',' };
-            char[] separator2 = new char[1] { ':' };
-            array = attachInfo.Split(separator);
-            string[] array3 = new string[array.Length];
-            for (int i = 0; i < array.Length; i++)
+            string[] entries = null;
+            string[] fields = null;
+            char[] entrySeparator = new char[1] { ',' };
+            char[] fieldSeparator = new char[1] { ':' };
+            entries = attachInfo.Split(entrySeparator);
+            string[] saveNames = new string[entries.Length];
+            for (int i = 0; i < entries.Length; i++)
             {
-                string text = array[i];
-                array2 = text.Split(separator2);
-                string text2 = (text == string.Empty) ? string.Empty : array2[1];
-                array3[i] = text2;
+                string entry = entries[i];
+                fields = entry.Split(fieldSeparator);
+                string saveName = (entry == string.Empty) ? string.Empty : fields[1];
+                saveNames[i] = saveName;
             }
-            return array3;
+            return saveNames;
         }
 
         /// <summary>
@@ -1703,77 +1703,77 @@ namespace httpClient
         /// </summary>
         private void refreshTreeview()
         {
-            List<Message> messageInformation = null;
-            List<Message> messageInformation2 = null;
+            List<Message> inboxMessages = null;
+            List<Message> outboxMessages = null;
             trvDevInfo.Nodes.Clear();
             for (int i = 0; i < mLstDev.Count; i++)
             {
-                TreeNode treeNode = new TreeNode();
-                TreeNode treeNode2 = new TreeNode();
-                TreeNode treeNode3 = new TreeNode();
-                treeNode2.Text = "Inbox";
-                treeNode3.Text = "Outbox";
-                device val = mLstDev[i];
-                treeNode.Text = val.Name + "(" + val.SerialNumber + ")";
-                messageInformation = getMessageInformation("DEVICE", val.SerialNumber);
-                messageInformation2 = getMessageInformation("UTIL", val.SerialNumber);
-                for (int j = 0; j < messageInformation.Count; j++)
+                TreeNode deviceNode = new TreeNode();
+                TreeNode inboxNode = new TreeNode();
+                TreeNode outboxNode = new TreeNode();
+                inboxNode.Text = "Inbox";
+                outboxNode.Text = "Outbox";
+                device dev = mLstDev[i];
+                deviceNode.Text = dev.Name + "(" + dev.SerialNumber + ")";
+                inboxMessages = getMessageInformation("DEVICE", dev.SerialNumber);
+                outboxMessages = getMessageInformation("UTIL", dev.SerialNumber);
+                for (int j = 0; j < inboxMessages.Count; j++)
                 {
-                    Message val2 = messageInformation[j];
-                    if (!(val.SerialNumber == val2.Source))
+                    Message msg = inboxMessages[j];
+                    if (!(dev.SerialNumber == msg.Source))
                     {
                         continue;
                     }
-                    string text = string.Empty;
-                    TreeNode treeNode4 = new TreeNode();
-                    if (val2.Status == "PENDING")
+                    string nodeText = string.Empty;
+                    TreeNode titleNode = new TreeNode();
+                    if (msg.Status == "PENDING")
                     {
-                        text = val2.Title + ": PENDING";
+                        nodeText = msg.Title + ": PENDING";
                     }
-                    else if (val2.Status == "SENT")
+                    else if (msg.Status == "SENT")
                     {
-                        text = val2.Title + ": " + val2.LastUpdate;
+                        nodeText = msg.Title + ": " + msg.LastUpdate;
                     }
-                    treeNode4.Text = text;
-                    string[] array = extractAttachInfo(val2.Attach);
-                    for (int k = 0; k < array.Length; k++)
+                    titleNode.Text = nodeText;
+                    string[] saveNames = extractAttachInfo(msg.Attach);
+                    for (int k = 0; k < saveNames.Length; k++)
                     {
-                        TreeNode treeNode5 = new TreeNode();
-                        treeNode5.Text = "Attach: " + array[k];
-                        treeNode4.Nodes.Add(treeNode5);
+                        TreeNode attachNode = new TreeNode();
+                        attachNode.Text = "Attach: " + saveNames[k];
+                        titleNode.Nodes.Add(attachNode);
                     }
-                    treeNode2.Nodes.Add(treeNode4);
+                    inboxNode.Nodes.Add(titleNode);
                 }
-                for (int l = 0; l < messageInformation2.Count; l++)
+                for (int l = 0; l < outboxMessages.Count; l++)
                 {
-                    Message val3 = messageInformation2[l];
-                    if (!(val3.destination == val.SerialNumber))
+                    Message msg = outboxMessages[l];
+                    if (!(msg.destination == dev.SerialNumber))
                     {
                         continue;
                     }
-                    string text = string.Empty;
-                    TreeNode treeNode6 = new TreeNode();
-                    if (val3.Status == "PENDING")
+                    string nodeText = string.Empty;
+                    TreeNode titleNode = new TreeNode();
+                    if (msg.Status == "PENDING")
                     {
-                        text = val3.Title + ": PENDING";
+                        nodeText = msg.Title + ": PENDING";
                     }
-                    else if (val3.Status == "SENT")
+                    else if (msg.Status == "SENT")
                     {
-                        text = val3.Title + ": " + val3.LastUpdate;
+                        nodeText = msg.Title + ": " + msg.LastUpdate;
                     }
-                    treeNode6.Text = text;
-                    string[] array2 = extractAttachInfo(val3.Attach);
-                    for (int m = 0; m < array2.Length; m++)
+                    titleNode.Text = nodeText;
+                    string[] saveNames = extractAttachInfo(msg.Attach);
+                    for (int m = 0; m < saveNames.Length; m++)
                     {
-                        TreeNode treeNode7 = new TreeNode();
-                        treeNode7.Text = "Attach: " + array2[m];
-                        treeNode6.Nodes.Add(treeNode7);
+                        TreeNode attachNode = new TreeNode();
+                        attachNode.Text = "Attach: " + saveNames[m];
+                        titleNode.Nodes.Add(attachNode);
                     }
-                    treeNode3.Nodes.Add(treeNode6);
+                    outboxNode.Nodes.Add(titleNode);
                 }
-                treeNode.Nodes.Add(treeNode2);
-                treeNode.Nodes.Add(treeNode3);
-                trvDevInfo.Nodes.Add(treeNode);
+                deviceNode.Nodes.Add(inboxNode);
+                deviceNode.Nodes.Add(outboxNode);
+                trvDevInfo.Nodes.Add(deviceNode);
             }
         }
 
@@ -1786,110 +1786,110 @@ namespace httpClient
         /// </summary>
         private TreeNode getDevNodeInfo(device nDev)
         {
-            List<Message> messageInformation = null;
-            List<Message> messageInformation2 = null;
-            TreeNode treeNode = new TreeNode();
-            treeNode.Name = cDeviceNodeName;
-            treeNode.SelectedImageIndex = 0;
-            treeNode.ImageIndex = 0;
-            TreeNode treeNode2 = new TreeNode();
-            treeNode2.Name = cDescriptionName;
-            treeNode2.SelectedImageIndex = 1;
-            treeNode2.ImageIndex = 1;
-            TreeNode treeNode3 = new TreeNode();
-            treeNode3.Name = cInboxNodeName;
-            treeNode3.SelectedImageIndex = 2;
-            treeNode3.ImageIndex = 2;
-            TreeNode treeNode4 = new TreeNode();
-            treeNode4.Name = cOutboxNodeName;
-            treeNode4.SelectedImageIndex = 3;
-            treeNode4.ImageIndex = 3;
-            treeNode.Text = nDev.Name + "(" + nDev.SerialNumber + ")";
-            treeNode3.Text = cInboxText;
-            treeNode4.Text = cOutboxTex;
-            treeNode2.Text = "DESCRIPTION: " + nDev.Description;
-            messageInformation = getMessageInformation("DEVICE", nDev.SerialNumber);
-            messageInformation2 = getMessageInformation("UTIL", nDev.SerialNumber);
-            for (int i = 0; i < messageInformation.Count; i++)
+            List<Message> inboxMessages = null;
+            List<Message> outboxMessages = null;
+            TreeNode deviceNode = new TreeNode();
+            deviceNode.Name = cDeviceNodeName;
+            deviceNode.SelectedImageIndex = (int)IMAGE_INDEX.DEVICE_INDEX;
+            deviceNode.ImageIndex = (int)IMAGE_INDEX.DEVICE_INDEX;
+            TreeNode descriptionNode = new TreeNode();
+            descriptionNode.Name = cDescriptionName;
+            descriptionNode.SelectedImageIndex = (int)IMAGE_INDEX.DESCRIPTION_INDEX;
+            descriptionNode.ImageIndex = (int)IMAGE_INDEX.DESCRIPTION_INDEX;
+            TreeNode inboxNode = new TreeNode();
+            inboxNode.Name = cInboxNodeName;
+            inboxNode.SelectedImageIndex = (int)IMAGE_INDEX.INBOX_INDEX;
+            inboxNode.ImageIndex = (int)IMAGE_INDEX.INBOX_INDEX;
+            TreeNode outboxNode = new TreeNode();
+            outboxNode.Name = cOutboxNodeName;
+            outboxNode.SelectedImageIndex = (int)IMAGE_INDEX.OUTBOX_INDEX;
+            outboxNode.ImageIndex = (int)IMAGE_INDEX.OUTBOX_INDEX;
+            deviceNode.Text = nDev.Name + "(" + nDev.SerialNumber + ")";
+            inboxNode.Text = cInboxText;
+            outboxNode.Text = cOutboxTex;
+            descriptionNode.Text = "DESCRIPTION: " + nDev.Description;
+            inboxMessages = getMessageInformation("DEVICE", nDev.SerialNumber);
+            outboxMessages = getMessageInformation("UTIL", nDev.SerialNumber);
+            for (int i = 0; i < inboxMessages.Count; i++)
             {
-                Message val = messageInformation[i];
+                Message msg = inboxMessages[i];
                 // INBOX lists messages sent from this device. getMessage("DEVICE") keeps those
                 // addressed to UTIL, and this check keeps the ones whose Source is the device
                 // serial.
-                if (!(nDev.SerialNumber == val.Source))
+                if (!(nDev.SerialNumber == msg.Source))
                 {
                     continue;
                 }
-                string text = string.Empty;
-                TreeNode treeNode5 = new TreeNode();
-                treeNode5.SelectedImageIndex = 4;
-                treeNode5.ImageIndex = 4;
-                treeNode5.Name = cTitleNodeName;
+                string nodeText = string.Empty;
+                TreeNode titleNode = new TreeNode();
+                titleNode.SelectedImageIndex = (int)IMAGE_INDEX.MSG_INDEX;
+                titleNode.ImageIndex = (int)IMAGE_INDEX.MSG_INDEX;
+                titleNode.Name = cTitleNodeName;
                 // Status is matched case-insensitively. A status other than PENDING or SENT leaves
                 // the node text empty.
-                if (val.Status.ToUpper() == "PENDING")
+                if (msg.Status.ToUpper() == "PENDING")
                 {
-                    text = val.Title + ": Pending";
+                    nodeText = msg.Title + ": Pending";
                 }
-                else if (val.Status.ToUpper() == "SENT")
+                else if (msg.Status.ToUpper() == "SENT")
                 {
-                    text = val.Title + ": " + val.LastUpdate;
+                    nodeText = msg.Title + ": " + msg.LastUpdate;
                 }
-                treeNode5.Text = text;
-                treeNode5.Tag = val;
-                string[] array = extractAttachInfo(val.Attach);
-                for (int j = 0; j < array.Length; j++)
+                titleNode.Text = nodeText;
+                titleNode.Tag = msg;
+                string[] saveNames = extractAttachInfo(msg.Attach);
+                for (int j = 0; j < saveNames.Length; j++)
                 {
-                    TreeNode treeNode6 = new TreeNode();
-                    treeNode6.NodeFont = new Font("Microsoft Sans Serif", 8.25f, FontStyle.Italic);
-                    treeNode6.SelectedImageIndex = 5;
-                    treeNode6.ImageIndex = 5;
-                    treeNode6.Name = cAttachNodeName;
-                    treeNode6.Text = "ATTACH: " + array[j];
-                    treeNode5.Nodes.Add(treeNode6);
+                    TreeNode attachNode = new TreeNode();
+                    attachNode.NodeFont = new Font("Microsoft Sans Serif", 8.25f, FontStyle.Italic);
+                    attachNode.SelectedImageIndex = (int)IMAGE_INDEX.ATTACH_INDEX;
+                    attachNode.ImageIndex = (int)IMAGE_INDEX.ATTACH_INDEX;
+                    attachNode.Name = cAttachNodeName;
+                    attachNode.Text = "ATTACH: " + saveNames[j];
+                    titleNode.Nodes.Add(attachNode);
                 }
-                treeNode3.Nodes.Add(treeNode5);
+                inboxNode.Nodes.Add(titleNode);
             }
-            for (int k = 0; k < messageInformation2.Count; k++)
+            for (int k = 0; k < outboxMessages.Count; k++)
             {
-                Message val2 = messageInformation2[k];
+                Message msg = outboxMessages[k];
                 // OUTBOX lists messages from UTIL whose destination is this device.
-                if (!(val2.destination == nDev.SerialNumber))
+                if (!(msg.destination == nDev.SerialNumber))
                 {
                     continue;
                 }
-                string text = string.Empty;
-                TreeNode treeNode7 = new TreeNode();
-                treeNode7.SelectedImageIndex = 4;
-                treeNode7.ImageIndex = 4;
-                treeNode7.Name = cTitleNodeName;
-                if (val2.Status.ToUpper() == "PENDING")
+                string nodeText = string.Empty;
+                TreeNode titleNode = new TreeNode();
+                titleNode.SelectedImageIndex = (int)IMAGE_INDEX.MSG_INDEX;
+                titleNode.ImageIndex = (int)IMAGE_INDEX.MSG_INDEX;
+                titleNode.Name = cTitleNodeName;
+                if (msg.Status.ToUpper() == "PENDING")
                 {
-                    text = val2.Title + ": Pending";
+                    nodeText = msg.Title + ": Pending";
                 }
-                else if (val2.Status.ToUpper() == "SENT")
+                else if (msg.Status.ToUpper() == "SENT")
                 {
-                    text = val2.Title + ": " + val2.LastUpdate;
+                    nodeText = msg.Title + ": " + msg.LastUpdate;
                 }
-                treeNode7.Text = text;
-                treeNode7.Tag = val2;
-                string[] array2 = extractAttachInfo(val2.Attach);
-                for (int l = 0; l < array2.Length; l++)
+                titleNode.Text = nodeText;
+                titleNode.Tag = msg;
+                string[] saveNames = extractAttachInfo(msg.Attach);
+                for (int l = 0; l < saveNames.Length; l++)
                 {
-                    TreeNode treeNode8 = new TreeNode();
-                    treeNode8.NodeFont = new Font("Microsoft Sans Serif", 8.25f, FontStyle.Italic);
-                    treeNode8.Name = cAttachNodeName;
-                    treeNode8.SelectedImageIndex = 5;
-                    treeNode8.ImageIndex = 5;
-                    treeNode8.Text = "ATTACH: " + array2[l];
-                    treeNode7.Nodes.Add(treeNode8);
+                    TreeNode attachNode = new TreeNode();
+                    attachNode.NodeFont = new Font("Microsoft Sans Serif", 8.25f, FontStyle.Italic);
+                    attachNode.Name = cAttachNodeName;
+                    attachNode.SelectedImageIndex = (int)IMAGE_INDEX.ATTACH_INDEX;
+                    attachNode.ImageIndex = (int)IMAGE_INDEX.ATTACH_INDEX;
+                    attachNode.Text = "ATTACH: " + saveNames[l];
+                    titleNode.Nodes.Add(attachNode);
                 }
-                treeNode4.Nodes.Add(treeNode7);
+                outboxNode.Nodes.Add(titleNode);
             }
-            treeNode.Nodes.Add(treeNode2);
-            treeNode.Nodes.Add(treeNode3);
-            treeNode.Nodes.Add(treeNode4);
-            return treeNode;
+            deviceNode.Nodes.Add(descriptionNode);
+            deviceNode.Nodes.Add(inboxNode);
+            deviceNode.Nodes.Add(outboxNode);
+            return deviceNode;
         }
 
         /// <summary>
@@ -1902,34 +1902,34 @@ namespace httpClient
             trvDevInfo.Nodes.Clear();
             for (int i = 0; i < mLstDev.Count; i++)
             {
-                device val = mLstDev[i];
-                TreeNode devNodeInfo = null;
+                device dev = mLstDev[i];
+                TreeNode deviceNode = null;
                 if (name == string.Empty && serialNumber == string.Empty)
                 {
-                    devNodeInfo = getDevNodeInfo(val);
+                    deviceNode = getDevNodeInfo(dev);
                 }
                 else if (name == string.Empty && serialNumber != string.Empty)
                 {
-                    if (val.SerialNumber == serialNumber)
+                    if (dev.SerialNumber == serialNumber)
                     {
-                        devNodeInfo = getDevNodeInfo(val);
+                        deviceNode = getDevNodeInfo(dev);
                     }
                 }
                 else if (name != string.Empty && serialNumber == string.Empty)
                 {
-                    if (val.Name == name)
+                    if (dev.Name == name)
                     {
-                        devNodeInfo = getDevNodeInfo(val);
+                        deviceNode = getDevNodeInfo(dev);
                     }
                 }
-                else if (name != string.Empty && serialNumber != string.Empty && val.Name == name && val.SerialNumber == serialNumber)
+                else if (name != string.Empty && serialNumber != string.Empty && dev.Name == name && dev.SerialNumber == serialNumber)
                 {
-                    devNodeInfo = getDevNodeInfo(val);
+                    deviceNode = getDevNodeInfo(dev);
                 }
-                if (devNodeInfo != null)
+                if (deviceNode != null)
                 {
-                    devNodeInfo.Tag = val;
-                    trvDevInfo.Nodes.Add(devNodeInfo);
+                    deviceNode.Tag = dev;
+                    trvDevInfo.Nodes.Add(deviceNode);
                 }
             }
         }
