@@ -1955,25 +1955,25 @@ namespace httpClient
         /// </summary>
         private string getMessage(ref Command cmdObj)
         {
-            int result = 0;
-            string text = getServerName();
-            string text2 = getPort();
-            string text3 = getPath();
+            int portNumber = 0;
+            string serverName = getServerName();
+            string port = getPort();
+            string path = getPath();
             string wisserveSerial = getWisserveSerial();
             string groupName = getGroupName();
             string key = getGroupKey();
-            if (!int.TryParse(text2, out result))
+            if (!int.TryParse(port, out portNumber))
             {
                 return "Invalid port number.";
             }
             UriBuilder uriBuilder = new UriBuilder();
             uriBuilder.Scheme = "http";
-            uriBuilder.Host = text;
-            uriBuilder.Port = result;
-            uriBuilder.Path = text3;
+            uriBuilder.Host = serverName;
+            uriBuilder.Port = portNumber;
+            uriBuilder.Path = path;
             TreeNode parent = devSelectedNode.selectNode.Parent;
-            Message val = (Message)parent.Tag;
-            string source = val.Source;
+            Message msg = (Message)parent.Tag;
+            string source = msg.Source;
             string messageCommand = cmdObj.getMessageCommand(wisserveSerial, groupName, key, source);
             // Resets the bar, then animates for up to 100 ticks while the request runs.
             // waitProgress after the reply holds until the animation ends.
@@ -1983,7 +1983,7 @@ namespace httpClient
             string response = null;
             try
             {
-                response = cmdObj.postRequest("http", text, text2, text3, messageCommand);
+                response = cmdObj.postRequest("http", serverName, port, path, messageCommand);
             }
             catch (Exception ex)
             {
@@ -2002,9 +2002,9 @@ namespace httpClient
         /// </summary>
         private guiMessage extractResponseFromGetMessage(string response, string serverPath, ref string[] attach, ref string[] path, ref MessageInfo msgInfo, ref Command cmdObj)
         {
-            int num = 0;
-            string text = response.ToUpper();
-            if (!text.Contains(":GETMSG"))
+            int fileCount = 0;
+            string upperResponse = response.ToUpper();
+            if (!upperResponse.Contains(":GETMSG"))
             {
                 return new guiMessage
                 {
@@ -2013,7 +2013,7 @@ namespace httpClient
                     MessageHeader = "Get Message Error"
                 };
             }
-            if (text.Contains("ERROR:GETMSG"))
+            if (upperResponse.Contains("ERROR:GETMSG"))
             {
                 return new guiMessage
                 {
@@ -2022,14 +2022,14 @@ namespace httpClient
                     MessageHeader = "Get Message Error"
                 };
             }
-            if (text.Contains("OK:GETMSG"))
+            if (upperResponse.Contains("OK:GETMSG"))
             {
                 // Only the single character after the first comma is read as the count. So
                 // "OK:GETMSG,0" stops here with Type 3, and "OK:GETMSG,12" reads 1. A non-digit
                 // there makes Convert.ToInt32 throw FormatException.
-                string value = text.Substring(text.IndexOf(',') + 1, 1);
-                num = Convert.ToInt32(value);
-                if (num == 0)
+                string countText = upperResponse.Substring(upperResponse.IndexOf(',') + 1, 1);
+                fileCount = Convert.ToInt32(countText);
+                if (fileCount == 0)
                 {
                     return new guiMessage
                     {
@@ -2041,22 +2041,22 @@ namespace httpClient
             }
             // Splitting uses the original response, not the upper-cased copy, so attachment and
             // path text keep their case.
-            string[] array = response.Split(new string[1] { "\r\n<BR>" }, StringSplitOptions.None);
-            string value2 = array[0].Substring(array[0].IndexOf(',') + 1);
+            string[] lines = response.Split(new string[1] { "\r\n<BR>" }, StringSplitOptions.None);
+            string firstLineValue = lines[0].Substring(lines[0].IndexOf(',') + 1);
             // The parsed value is discarded. The call only throws FormatException when the text
             // after the first comma of the first line is not an integer.
-            Convert.ToInt32(value2);
+            Convert.ToInt32(firstLineValue);
             // The header line is overwritten with "S" before the lines go to getMessageInfo.
-            array[0] = "S";
-            msgInfo = cmdObj.getMessageInfo(array);
+            lines[0] = "S";
+            msgInfo = cmdObj.getMessageInfo(lines);
             updateLbl("", "");
             hideProgressBar();
-            char[] separator = new char[1] { ':' };
-            char[] separator2 = new char[1] { '/' };
-            attach = msgInfo.Attach.Split(separator);
+            char[] attachSeparator = new char[1] { ':' };
+            char[] pathSeparator = new char[1] { '/' };
+            attach = msgInfo.Attach.Split(attachSeparator);
             // serverPath is getPath(), so "wis/message.php" gives path[0] = "wis". downloadFile
             // puts that folder in front of the message path.
-            path = serverPath.Split(separator2);
+            path = serverPath.Split(pathSeparator);
             return new guiMessage
             {
                 Type = 2,
@@ -2214,15 +2214,13 @@ namespace httpClient
         /// </summary>
         private guiMessage downloadFile(Message mMsg, int index)
         {
-            string text = string.Empty;
-            guiMessage result = null;
+            string fileName = string.Empty;
             Managefile managefile = new Managefile();
-            string[] array = new string[4];
-            char[] separator = new char[1] { ':' };
-            char[] separator2 = new char[1] { ',' };
-            string[] array2 = mMsg.Attach.Split(separator2);
-            int num = array2.Length;
-            if (index > num)
+            char[] fieldSeparator = new char[1] { ':' };
+            char[] entrySeparator = new char[1] { ',' };
+            string[] entries = mMsg.Attach.Split(entrySeparator);
+            int entryCount = entries.Length;
+            if (index > entryCount)
             {
                 return new guiMessage
                 {
@@ -2231,11 +2229,11 @@ namespace httpClient
                     Message = "Check sum error."
                 };
             }
-            // array[0] is the file name on the server and array[1] the name offered in the save
-            // dialog. array[2] and array[3] are the expected size and checksum in hex.
-            array = array2[index].Split(separator);
-            text = managefile.saveFile(array[1]);
-            if (text == string.Empty)
+            // fields[0] is the file name on the server and fields[1] the name offered in the save
+            // dialog. fields[2] and fields[3] are the expected size and checksum in hex.
+            string[] fields = entries[index].Split(fieldSeparator);
+            fileName = managefile.saveFile(fields[1]);
+            if (fileName == string.Empty)
             {
                 managefile = null;
                 return new guiMessage
@@ -2255,29 +2253,29 @@ namespace httpClient
             uriBuilder.Port = Convert.ToInt32(port);
             // getserverPath returns the bare server path without "message.php". Example: path
             // "wis", message path "dev01/" and file "fw.bin" give "wis/dev01/fw.bin".
-            uriBuilder.Path = path + "/" + mMsg.Path + array[0];
+            uriBuilder.Path = path + "/" + mMsg.Path + fields[0];
             showProgressBar();
             // clearProcessStatus resets the bar to zero and hides it. The showProgressBar call
             // inside updateProgressbar shows it again.
             clearProcessStatus();
             updateLbl("", "Dowloading file.....");
             updateProgressbar(100);
-            bool flag = false;
-            DownloadFile downloadFile = new DownloadFile();
+            bool downloaded = false;
+            DownloadFile downloader = new DownloadFile();
             try
             {
-                flag = downloadFile.Download(uriBuilder.Uri, text, updateLbl);
+                downloaded = downloader.Download(uriBuilder.Uri, fileName, updateLbl);
             }
             catch (Exception ex)
             {
                 uriBuilder = null;
-                downloadFile = null;
+                downloader = null;
                 throw ex;
             }
-            if (!flag)
+            if (!downloaded)
             {
                 uriBuilder = null;
-                downloadFile = null;
+                downloader = null;
                 return new guiMessage
                 {
                     Type = 0,
@@ -2287,30 +2285,30 @@ namespace httpClient
             }
             // Sizes are hex, so "400" means 1024 bytes. Convert.ToInt32 with base 16 takes at most
             // eight hex digits.
-            long num2 = Convert.ToInt32(array[2], 16);
-            long num3 = Convert.ToInt32(array[3], 16);
+            long expectedSize = Convert.ToInt32(fields[2], 16);
+            long expectedChecksum = Convert.ToInt32(fields[3], 16);
             FileInfo fileInfo = null;
             try
             {
-                fileInfo = new FileInfo(text);
+                fileInfo = new FileInfo(fileName);
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
                 managefile = null;
                 uriBuilder = null;
-                downloadFile = null;
-                throw ex2;
+                downloader = null;
+                throw ex;
             }
             Errordetection errordetection = new Errordetection();
             long length = fileInfo.Length;
-            long num4 = errordetection.checksum32(text);
+            long checksum = errordetection.checksum32(fileName);
             fileInfo = null;
             errordetection = null;
             // Size is tested before checksum, so a truncated file reports "File size error." even
             // though its checksum also differs.
-            if (num2 != length || num3 != num4)
+            if (expectedSize != length || expectedChecksum != checksum)
             {
-                if (num2 != length)
+                if (expectedSize != length)
                 {
                     clearProcessStatus();
                     return new guiMessage
@@ -2320,7 +2318,7 @@ namespace httpClient
                         Message = "File size error."
                     };
                 }
-                if (num3 != num4)
+                if (expectedChecksum != checksum)
                 {
                     return new guiMessage
                     {
@@ -2346,14 +2344,9 @@ namespace httpClient
         {
             string response = string.Empty;
             guiMessage result = null;
-            string serverName = getServerName();
             string path = getPath();
-            string port = getPort();
-            string wisserveSerial = getWisserveSerial();
-            string groupName = getGroupName();
-            string groupKey = getGroupKey();
-            string[] AttachInfo = null;
-            string[] path2 = null;
+            string[] attach = null;
+            string[] serverPathParts = null;
             MessageInfo msgInfo = null;
             try
             {
@@ -2365,11 +2358,11 @@ namespace httpClient
             }
             try
             {
-                result = extractResponseFromGetMessage(response, path, ref AttachInfo, ref path2, ref msgInfo, ref mCmdObj);
+                result = extractResponseFromGetMessage(response, path, ref attach, ref serverPathParts, ref msgInfo, ref mCmdObj);
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                throw ex2;
+                throw ex;
             }
             if (result.Type != 2)
             {
@@ -2377,11 +2370,11 @@ namespace httpClient
             }
             try
             {
-                result = downloadFile(AttachInfo, path2, msgInfo);
+                result = downloadFile(attach, serverPathParts, msgInfo);
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                throw ex3;
+                throw ex;
             }
             return result;
         }
@@ -2394,10 +2387,10 @@ namespace httpClient
             guiMessage result = null;
             TreeNode selectNode = devSelectedNode.selectNode;
             int index = selectNode.Index;
-            Message val = (Message)selectNode.Parent.Tag;
+            Message msg = (Message)selectNode.Parent.Tag;
             try
             {
-                result = downloadFile(val, index);
+                result = downloadFile(msg, index);
             }
             catch (Exception ex)
             {
@@ -2408,19 +2401,18 @@ namespace httpClient
 
         /// <summary>
         /// Chooses the upload by which names are set: config only, firmware only, or both together.
-        /// With neither set, no request is made, text stays empty and Type 5 is returned.
+        /// With neither set, no request is made, response stays empty and Type 5 is returned.
         /// </summary>
         private guiMessage uploadProcess(string devName)
         {
             string firmwareName = getFirmwareName();
             string configName = getConfigName();
-            string text = string.Empty;
-            guiMessage result = null;
+            string response = string.Empty;
             if (firmwareName == string.Empty && configName != string.Empty)
             {
                 try
                 {
-                    text = uploadFile(configName, devName);
+                    response = uploadFile(configName, devName);
                 }
                 catch (Exception ex)
                 {
@@ -2431,26 +2423,26 @@ namespace httpClient
             {
                 try
                 {
-                    text = uploadFile(firmwareName, devName);
+                    response = uploadFile(firmwareName, devName);
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    throw ex2;
+                    throw ex;
                 }
             }
             else if (firmwareName != string.Empty && configName != string.Empty)
             {
                 try
                 {
-                    text = uploadCfgFWFile(configName, firmwareName, devName);
+                    response = uploadCfgFWFile(configName, firmwareName, devName);
                 }
-                catch (Exception ex3)
+                catch (Exception ex)
                 {
-                    throw ex3;
+                    throw ex;
                 }
             }
-            text = text.ToUpper();
-            if (text == string.Empty)
+            response = response.ToUpper();
+            if (response == string.Empty)
             {
                 return new guiMessage
                 {
@@ -2462,10 +2454,10 @@ namespace httpClient
             // A two-line reply of "WARNING:" then "OK:" means files already exist for the device
             // (Type 3). A single "OK:" line refreshes the tree before reporting Type 1. A single
             // "ERROR:" line gives Type 0. Other replies fall through to a default guiMessage.
-            string[] array2 = text.Split(new string[1] { "\r\n<BR>" }, StringSplitOptions.None);
-            if (array2.Length > 1)
+            string[] lines = response.Split(new string[1] { "\r\n<BR>" }, StringSplitOptions.None);
+            if (lines.Length > 1)
             {
-                if (array2[0].Contains("WARNING:") && array2[1].Contains("OK:"))
+                if (lines[0].Contains("WARNING:") && lines[1].Contains("OK:"))
                 {
                     return new guiMessage
                     {
@@ -2477,7 +2469,7 @@ namespace httpClient
             }
             else
             {
-                if (array2[0].Contains("OK:"))
+                if (lines[0].Contains("OK:"))
                 {
                     string deviceName = getDeviceName();
                     string deviceSerial = getDeviceSerial();
@@ -2485,9 +2477,9 @@ namespace httpClient
                     {
                         refreshDeviceView(deviceName, deviceSerial);
                     }
-                    catch (Exception ex4)
+                    catch (Exception ex)
                     {
-                        throw ex4;
+                        throw ex;
                     }
                     return new guiMessage
                     {
@@ -2496,7 +2488,7 @@ namespace httpClient
                         MessageHeader = "Uploading File Information"
                     };
                 }
-                if (array2[0].Contains("ERROR:"))
+                if (lines[0].Contains("ERROR:"))
                 {
                     return new guiMessage
                     {
@@ -2525,9 +2517,9 @@ namespace httpClient
             }
             catch (Exception ex)
             {
-                string text = ex.Message;
-                string caption = indicateHeader(ref text);
-                MessageBox.Show(text, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                string exMsg = ex.Message;
+                string caption = indicateHeader(ref exMsg);
+                MessageBox.Show(exMsg, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
             }
             if (guiMessage != null && guiMessage.Type != 4)
             {
@@ -2564,9 +2556,9 @@ namespace httpClient
             }
             catch (Exception ex)
             {
-                string text = ex.Message;
-                string caption = indicateHeader(ref text);
-                MessageBox.Show(text, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                string exMsg = ex.Message;
+                string caption = indicateHeader(ref exMsg);
+                MessageBox.Show(exMsg, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
             }
             if (guiMesg != null && guiMesg.Type != 4)
             {
@@ -2648,11 +2640,11 @@ namespace httpClient
             {
                 refreshTreeview(devName, devSerial);
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
                 stopProgress();
                 trvDevInfo.Nodes.Clear();
-                MessageBox.Show(ex2.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand);
             }
             clearProcessStatus();
         }
@@ -2765,16 +2757,16 @@ namespace httpClient
             string wisserveSerial = getWisserveSerial();
             string groupName = getGroupName();
             string groupKey = getGroupKey();
-            string text = string.Empty;
+            string response = string.Empty;
             try
             {
-                text = mCmdObj.upload(serverName, path, port, "UPGRADE", fileName, devSerial, wisserveSerial, groupName, groupKey, "Uploading file.....");
+                response = mCmdObj.upload(serverName, path, port, "UPGRADE", fileName, devSerial, wisserveSerial, groupName, groupKey, "Uploading file.....");
             }
             catch (Exception ex)
             {
                 throw ex;
             }
-            return text;
+            return response;
         }
 
         private string uploadCfgFWFile(string cfg, string fw, string devSerial)
@@ -2785,16 +2777,16 @@ namespace httpClient
             string wisserveSerial = getWisserveSerial();
             string groupName = getGroupName();
             string groupKey = getGroupKey();
-            string text = string.Empty;
+            string response = string.Empty;
             try
             {
-                text = mCmdObj.upload(serverName, path, port, "UPGRADE", cfg, fw, devSerial, wisserveSerial, groupName, groupKey, "Uploading file.....");
+                response = mCmdObj.upload(serverName, path, port, "UPGRADE", cfg, fw, devSerial, wisserveSerial, groupName, groupKey, "Uploading file.....");
             }
             catch (Exception ex)
             {
                 throw ex;
             }
-            return text;
+            return response;
         }
 
         /// <summary>
