@@ -2654,11 +2654,11 @@ namespace httpClient
         /// </summary>
         private void DeleteSelectFunction(string msgID)
         {
-            bool flag = false;
+            bool deleted = false;
             inactiveMouseCursor();
             try
             {
-                flag = deleteMessage(msgID);
+                deleted = deleteMessage(msgID);
             }
             catch (Exception ex)
             {
@@ -2671,7 +2671,7 @@ namespace httpClient
                 return;
             }
             clearProcessStatus();
-            if (flag)
+            if (deleted)
             {
                 string deviceName = getDeviceName();
                 string deviceSerial = getDeviceSerial();
@@ -2679,12 +2679,12 @@ namespace httpClient
                 {
                     refreshDeviceView(deviceName, deviceSerial);
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    string exMsg2 = ex2.Message;
-                    string caption2 = indicateHeader(ref exMsg2);
+                    string exMsg = ex.Message;
+                    string caption = indicateHeader(ref exMsg);
                     stopProgress();
-                    MessageBox.Show(exMsg2, caption2, MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                    MessageBox.Show(exMsg, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
                     activeMouseCursor();
                     clearProcessStatus();
                     return;
@@ -2706,24 +2706,23 @@ namespace httpClient
                 DialogResult dialogResult = MessageBox.Show("Are you sure you want to delete this message?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
                 if (dialogResult == DialogResult.OK)
                 {
-                    Message val = (Message)devSelectedNode.selectNode.Tag;
-                    DeleteSelectFunction(val.ID);
+                    Message msg = (Message)devSelectedNode.selectNode.Tag;
+                    DeleteSelectFunction(msg.ID);
                 }
             }
             else if (devSelectedNode.nodeType == NODE_SELECT.MSGBOXNODE)
             {
-                DialogResult dialogResult2 = DialogResult.Cancel;
+                DialogResult dialogResult = DialogResult.Cancel;
                 if (devSelectedNode.selectNode.Name == cInboxNodeName)
                 {
-                    dialogResult2 = MessageBox.Show("Are you sure you want to delete all message from INBOX?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
+                    dialogResult = MessageBox.Show("Are you sure you want to delete all message from INBOX?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
                 }
                 else if (devSelectedNode.selectNode.Name == cOutboxNodeName)
                 {
-                    dialogResult2 = MessageBox.Show("Are you sure you want to delete all message from OUTBOX?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
+                    dialogResult = MessageBox.Show("Are you sure you want to delete all message from OUTBOX?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
                 }
-                if (dialogResult2 == DialogResult.OK)
+                if (dialogResult == DialogResult.OK)
                 {
-                    _ = (Message)devSelectedNode.selectNode.Tag;
                     deleteAllMsgSelection();
                 }
             }
@@ -2795,7 +2794,7 @@ namespace httpClient
         /// </summary>
         private string getDevFromTreeview()
         {
-            string text = string.Empty;
+            string nodeText = string.Empty;
             TreeView treeView = trvDevInfo;
             for (int i = 0; i < treeView.Nodes.Count; i++)
             {
@@ -2804,12 +2803,12 @@ namespace httpClient
                     string name = treeView.Nodes[i].Name;
                     if (name == cDeviceNodeName)
                     {
-                        text = treeView.Nodes[i].Text;
-                        if (text.Contains("("))
+                        nodeText = treeView.Nodes[i].Text;
+                        if (nodeText.Contains("("))
                         {
-                            text = text.Substring(text.IndexOf("(") + 1);
-                            text = text.Remove(text.IndexOf(")"));
-                            return text;
+                            nodeText = nodeText.Substring(nodeText.IndexOf("(") + 1);
+                            nodeText = nodeText.Remove(nodeText.IndexOf(")"));
+                            return nodeText;
                         }
                     }
                 }
@@ -2825,20 +2824,19 @@ namespace httpClient
             TreeView treeView = trvDevInfo;
             for (int i = 0; i < treeView.Nodes.Count; i++)
             {
-                TreeNode treeNode = treeView.Nodes[i];
-                for (int j = 0; j < treeNode.Nodes.Count; j++)
+                TreeNode deviceNode = treeView.Nodes[i];
+                for (int j = 0; j < deviceNode.Nodes.Count; j++)
                 {
-                    TreeNode treeNode2 = treeNode.Nodes[j];
-                    for (int k = 0; k < treeNode2.Nodes.Count; k++)
+                    TreeNode boxNode = deviceNode.Nodes[j];
+                    for (int k = 0; k < boxNode.Nodes.Count; k++)
                     {
-                        TreeNode treeNode3 = treeNode2.Nodes[k];
-                        if (!treeNode3.IsSelected || !(treeNode3.Name == cTitleNodeName))
+                        TreeNode titleNode = boxNode.Nodes[k];
+                        if (!titleNode.IsSelected || !(titleNode.Name == cTitleNodeName))
                         {
                             continue;
                         }
-                        Message val = (Message)treeNode3.Tag;
-                        string iD = val.ID;
-                        return iD;
+                        Message msg = (Message)titleNode.Tag;
+                        return msg.ID;
                     }
                 }
             }
@@ -2853,19 +2851,19 @@ namespace httpClient
         private void deleteAllMsgSelection()
         {
             TreeNode selectNode = devSelectedNode.selectNode;
-            string[] array = new string[selectNode.Nodes.Count];
-            int num = 0;
-            bool flag = false;
+            string[] msgIDs = new string[selectNode.Nodes.Count];
+            int count = 0;
+            bool deleted = false;
             for (int i = 0; i < selectNode.Nodes.Count; i++)
             {
-                TreeNode treeNode = selectNode.Nodes[i];
-                Message val = (Message)treeNode.Tag;
-                array[num++] = val.ID;
+                TreeNode titleNode = selectNode.Nodes[i];
+                Message msg = (Message)titleNode.Tag;
+                msgIDs[count++] = msg.ID;
             }
             inactiveMouseCursor();
             try
             {
-                flag = deleteMessage(array);
+                deleted = deleteMessage(msgIDs);
             }
             catch (Exception ex)
             {
@@ -2876,7 +2874,7 @@ namespace httpClient
                 clearProcessStatus();
                 return;
             }
-            if (flag)
+            if (deleted)
             {
                 string deviceName = getDeviceName();
                 string deviceSerial = getDeviceSerial();
@@ -2884,11 +2882,11 @@ namespace httpClient
                 {
                     refreshDeviceView(deviceName, deviceSerial);
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    string exMsg2 = ex2.Message;
-                    string caption2 = indicateHeader(ref exMsg2);
-                    MessageBox.Show(exMsg2, caption2, MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                    string exMsg = ex.Message;
+                    string caption = indicateHeader(ref exMsg);
+                    MessageBox.Show(exMsg, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
                     activeMouseCursor();
                     clearProcessStatus();
                     return;
@@ -2910,8 +2908,8 @@ namespace httpClient
             {
                 return;
             }
-            device val = (device)devSelectedNode.selectNode.Parent.Tag;
-            string serialNumber = val.SerialNumber;
+            device dev = (device)devSelectedNode.selectNode.Parent.Tag;
+            string serialNumber = dev.SerialNumber;
             inactiveMouseCursor();
             frmSelectFile frmSelectFile = null;
             string devModel = getDeviceModel();
@@ -2932,10 +2930,10 @@ namespace httpClient
                 }
                 catch (Exception ex)
                 {
-                    string text = ex.Message;
-                    string caption = indicateHeader(ref text);
+                    string exMsg = ex.Message;
+                    string caption = indicateHeader(ref exMsg);
                     stopProgress();
-                    MessageBox.Show(text, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
+                    MessageBox.Show(exMsg, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 }
                 if (guiMessage != null)
                 {
@@ -2970,9 +2968,9 @@ namespace httpClient
             UploadSelectFunction();
         }
 
-        private void updateBtnDeleteMsg(bool val)
+        private void updateBtnDeleteMsg(bool enabled)
         {
-            if (val)
+            if (enabled)
             {
                 tspBtnDelete.Enabled = true;
             }
@@ -3068,37 +3066,37 @@ namespace httpClient
             result.selectNode = null;
             for (int i = 0; i < trvDevInfo.Nodes.Count; i++)
             {
-                TreeNode treeNode = trvDevInfo.Nodes[i];
-                if (treeNode.IsSelected)
+                TreeNode deviceNode = trvDevInfo.Nodes[i];
+                if (deviceNode.IsSelected)
                 {
                     result.nodeType = NODE_SELECT.DEVICENODE;
-                    result.selectNode = treeNode;
+                    result.selectNode = deviceNode;
                     return result;
                 }
-                for (int j = 0; j < treeNode.Nodes.Count; j++)
+                for (int j = 0; j < deviceNode.Nodes.Count; j++)
                 {
-                    TreeNode treeNode2 = treeNode.Nodes[j];
-                    if (treeNode2.IsSelected)
+                    TreeNode boxNode = deviceNode.Nodes[j];
+                    if (boxNode.IsSelected)
                     {
-                        result.selectNode = treeNode2;
+                        result.selectNode = boxNode;
                         result.nodeType = NODE_SELECT.MSGBOXNODE;
                         return result;
                     }
-                    for (int k = 0; k < treeNode2.Nodes.Count; k++)
+                    for (int k = 0; k < boxNode.Nodes.Count; k++)
                     {
-                        TreeNode treeNode3 = treeNode2.Nodes[k];
-                        if (treeNode3.IsSelected)
+                        TreeNode titleNode = boxNode.Nodes[k];
+                        if (titleNode.IsSelected)
                         {
-                            result.selectNode = treeNode3;
+                            result.selectNode = titleNode;
                             result.nodeType = NODE_SELECT.MSGTITLENODE;
                             return result;
                         }
-                        for (int l = 0; l < treeNode3.Nodes.Count; l++)
+                        for (int l = 0; l < titleNode.Nodes.Count; l++)
                         {
-                            TreeNode treeNode4 = treeNode3.Nodes[l];
-                            if (treeNode4.IsSelected)
+                            TreeNode attachNode = titleNode.Nodes[l];
+                            if (attachNode.IsSelected)
                             {
-                                result.selectNode = treeNode4;
+                                result.selectNode = attachNode;
                                 result.nodeType = NODE_SELECT.MSGATTACHNODE;
                                 return result;
                             }
@@ -3270,11 +3268,11 @@ namespace httpClient
             {
                 return;
             }
-            Message val = (Message)devSelectedNode.selectNode.Tag;
+            Message msg = (Message)devSelectedNode.selectNode.Tag;
             DialogResult dialogResult = MessageBox.Show("Are you sure you want to delete message?", "Question", MessageBoxButtons.OKCancel, MessageBoxIcon.Question);
             if (dialogResult == DialogResult.OK)
             {
-                DeleteSelectFunction(val.ID);
+                DeleteSelectFunction(msg.ID);
             }
         }
 
@@ -3346,12 +3344,12 @@ namespace httpClient
             {
                 return;
             }
-            TreeNode parent = devSelectedNode.selectNode.Parent.Parent;
-            if (parent.Name == cInboxNodeName)
+            TreeNode boxNode = devSelectedNode.selectNode.Parent.Parent;
+            if (boxNode.Name == cInboxNodeName)
             {
-                TreeNode parent2 = devSelectedNode.selectNode.Parent;
-                Message val = (Message)parent2.Tag;
-                if (val.Status.ToUpper() == "PENDING")
+                TreeNode titleNode = devSelectedNode.selectNode.Parent;
+                Message msg = (Message)titleNode.Tag;
+                if (msg.Status.ToUpper() == "PENDING")
                 {
                     DownloadPendingMsgFunction();
                 }
@@ -3360,7 +3358,7 @@ namespace httpClient
                     DownloadSelectedMsgFunction();
                 }
             }
-            else if (parent.Name == cOutboxNodeName)
+            else if (boxNode.Name == cOutboxNodeName)
             {
                 DownloadSelectedMsgFunction();
             }
