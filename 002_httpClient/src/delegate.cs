@@ -10,6 +10,6 @@ namespace httpClient
     delegate void updateProgress(int val);
     delegate void waitProgress();
     delegate void progressStep(int step);
-    delegate void progressSpeed(int val);
+    delegate void progressSpeed(int speed);
     delegate void hideProgressBar();
 }
