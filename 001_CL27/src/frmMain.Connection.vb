@@ -73,7 +73,7 @@ Partial Public Class frmMain
             Me.btnLogging.Enabled = True
             btnClrLog.Enabled = True
             Me.btnPreTot.Enabled = True
-            ugfwtism.Enabled = True
+            tsmiUpgradeFirmware.Enabled = True
         ElseIf bolStatus = False Then
             Me.tsbCon.Text = "Connect"
             Me.tsmiRead.Enabled = False
@@ -100,7 +100,7 @@ Partial Public Class frmMain
             Me.btnMonRead.Enabled = False
             Me.btnUploadNow.Enabled = False
             Me.btnPreTot.Enabled = False
-            ugfwtism.Enabled = False
+            tsmiUpgradeFirmware.Enabled = False
         End If
     End Sub
 

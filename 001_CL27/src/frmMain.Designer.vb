@@ -606,7 +606,7 @@ Partial Class frmMain
         Me.tsmiAdv = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiTool = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiRemoteConfig = New System.Windows.Forms.ToolStripMenuItem
-        Me.ugfwtism = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiUpgradeFirmware = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiViewHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator

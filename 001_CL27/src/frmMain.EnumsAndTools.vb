@@ -615,7 +615,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub ugfwtism_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ugfwtism.Click
+    Private Sub tsmiUpgradeFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiUpgradeFirmware.Click
         Dim isd As DialogResult
         Dim passwordFrm As frmPassword
         passwordFrm = New frmPassword

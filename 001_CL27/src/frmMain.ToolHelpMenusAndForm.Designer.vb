@@ -10,7 +10,7 @@ Partial Class frmMain
         '
         'tsmiTool
         '
-        Me.tsmiTool.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiRemoteConfig, Me.ugfwtism})
+        Me.tsmiTool.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiRemoteConfig, Me.tsmiUpgradeFirmware})
         Me.tsmiTool.Name = "tsmiTool"
         Me.tsmiTool.Size = New System.Drawing.Size(43, 20)
         Me.tsmiTool.Text = "&Tool"
@@ -22,13 +22,13 @@ Partial Class frmMain
         Me.tsmiRemoteConfig.Size = New System.Drawing.Size(254, 22)
         Me.tsmiRemoteConfig.Text = "Remote Config"
         '
-        'ugfwtism
+        'tsmiUpgradeFirmware
         '
-        Me.ugfwtism.Enabled = False
-        Me.ugfwtism.Image = My.Resources.Resources.download_16x16
-        Me.ugfwtism.Name = "ugfwtism"
-        Me.ugfwtism.Size = New System.Drawing.Size(254, 22)
-        Me.ugfwtism.Text = "Switch to upgrade firmware mode"
+        Me.tsmiUpgradeFirmware.Enabled = False
+        Me.tsmiUpgradeFirmware.Image = My.Resources.Resources.download_16x16
+        Me.tsmiUpgradeFirmware.Name = "tsmiUpgradeFirmware"
+        Me.tsmiUpgradeFirmware.Size = New System.Drawing.Size(254, 22)
+        Me.tsmiUpgradeFirmware.Text = "Switch to upgrade firmware mode"
         '
         'tsmiHelp
         '

@@ -139,7 +139,7 @@ Partial Public Class frmMain
     Friend WithEvents Label168 As System.Windows.Forms.Label
     Friend WithEvents nudTgNum8 As System.Windows.Forms.NumericUpDown
     Friend WithEvents nudTgNum7 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents ugfwtism As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiUpgradeFirmware As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel13 As System.Windows.Forms.Panel
     Friend WithEvents btnHwWrite As System.Windows.Forms.Button
     Friend WithEvents Label169 As System.Windows.Forms.Label

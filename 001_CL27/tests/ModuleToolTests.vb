@@ -66,7 +66,7 @@ Public Class ModuleToolTests
                       Dim logged As Integer = ModuleStub.Log.Length
                       ' The box comes filled with text that is not the password.
                       Dim asIs As Action(Of Form) = Sub(f) App.Click(f, "btnPassOk")
-                      Assert.Equal("Wrong Password", Dialogs.During(Sub() App.Click(frm, "ugfwtism"), asIs).Last())
+                      Assert.Equal("Wrong Password", Dialogs.During(Sub() App.Click(frm, "tsmiUpgradeFirmware"), asIs).Last())
                       Assert.DoesNotContain("WS+BOOT", ModuleStub.Log.Substring(logged))
                       Assert.True(port.IsOpen)
 
@@ -74,7 +74,7 @@ Public Class ModuleToolTests
                                                          Ctl(Of TextBox)(f, "txtPass").Text = Ctl(Of String)(f, "gPassword")
                                                          App.Click(f, "btnPassOk")
                                                      End Sub
-                      Dialogs.During(Sub() App.Click(frm, "ugfwtism"), right)
+                      Dialogs.During(Sub() App.Click(frm, "tsmiUpgradeFirmware"), right)
                       Assert.Contains("WS+BOOT", ModuleStub.Log.Substring(logged))
                       Assert.False(port.IsOpen)
                       Assert.True(frm.IsDisposed)
