@@ -366,7 +366,7 @@ Partial Public Class frmMain
         If bytData Is Nothing Then
             MessageBox.Show("Can not save module.", "Save module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
-        ElseIf bytData(0) = &H94 Then
+        ElseIf bytData(0) = enmPID.No_Ack Then
             MessageBox.Show("Can not save module. Module No Ack.", "Save module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
@@ -669,7 +669,7 @@ Partial Public Class frmMain
             If bytData Is Nothing Then
                 MessageBox.Show("Can not save module.", "Save module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
-            ElseIf bytData(0) = &H94 Then
+            ElseIf bytData(0) = enmPID.No_Ack Then
                 MessageBox.Show("Can not save module. Module No Ack.", "Save module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
             End If
@@ -682,7 +682,7 @@ Partial Public Class frmMain
 
             ' &H93 is Ack: the device is restarting, so the port is closed, left closed through
             ' the Delay, then reopened.
-            If bytData(0) = &H93 Then
+            If bytData(0) = enmPID.Ack Then
                 '' Close Port
                 Try
                     SerialPort1.Close()
@@ -713,7 +713,7 @@ Partial Public Class frmMain
                 '=======================
                 MessageBox.Show("Successfully. Write Module.", "Write module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ShowTssl("Successfully. Write Module.")
-            ElseIf bytData(0) = &H94 Then
+            ElseIf bytData(0) = enmPID.No_Ack Then
                 MessageBox.Show("Can not reboot module. Module No Ack.", "Write module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             ''End Save Config

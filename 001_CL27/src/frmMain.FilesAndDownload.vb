@@ -174,9 +174,9 @@ Partial Public Class frmMain
         End If
 
         'If result is 0X94 Error Index
-        If result(0) = &H94 Then
+        If result(0) = enmPID.No_Ack Then
             Return responFromData
-        ElseIf result(0) = &H93 Then
+        ElseIf result(0) = enmPID.Ack Then
             'Receive Data
             If SerialPort1.IsOpen Then
                 Dim indata As String = ""

@@ -31,7 +31,7 @@ Partial Public Class frmMain
             End If
             ' A SaveData reply of 148 is treated as no acknowledgement. Any other first byte goes
             ' on to a reboot.
-            If _RX(0) <> 148 Then
+            If _RX(0) <> enmPID.No_Ack Then
                 _RX = SendCommand(enmPID.Reboot, 0, Nothing, 10000, 1, "")
                 If _RX Is Nothing Then
                     MessageBox.Show("Can not reboot module.", "Save module - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -40,7 +40,7 @@ Partial Public Class frmMain
 
                 ' A reboot reply of 147 means the module is restarting. The port is closed, the
                 ' code waits 10 seconds, and then reopens the port with one retry.
-                If _RX(0) = 147 Then
+                If _RX(0) = enmPID.Ack Then
                     Try
                         SerialPort1.Close()
                     Catch ex As Exception When Err.Number = 57
@@ -64,7 +64,7 @@ Partial Public Class frmMain
 
                     MessageBox.Show("Successfully. Write Module.", "Write module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ShowTssl("Successfully. Write Module.")
-                ElseIf _RX(0) = 148 Then
+                ElseIf _RX(0) = enmPID.No_Ack Then
                     MessageBox.Show("Can not reboot module. Module No Ack.", "Write module - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
