@@ -726,7 +726,7 @@ Public Class Func
     ''' code.
     ''' </summary>
     Private Shared Sub ReplaceEnCode(ByRef strIn As String, ByVal index As Integer)
-        Dim chrEnCode As Char = CType(strIn.Chars(index), Char)
+        Dim chrEnCode As Char = strIn.Chars(index)
         Dim cStrHexASCII As String = ""
         cStrHexASCII = "%" & Hex(Asc(chrEnCode)).PadLeft(2, "0"c)
         strIn = strIn.Remove(index, 1)

@@ -922,7 +922,7 @@ Public Class clsDataCfgV2_0_0
                     k += 16
 
                     '12
-                    Array.ConstrainedCopy(GetBytes(CStr(.Unit), 12), 0, FileHex, i, 12)
+                    Array.ConstrainedCopy(GetBytes(.Unit, 12), 0, FileHex, i, 12)
                     i += 12
                     k += 12
 
@@ -1636,7 +1636,7 @@ Public Class clsDataCfgV2_0_0
             '########################################################################
             For Each oAi In m_Ais
                 ' Two 64-byte texts per AI make one 128-byte write per AI.
-                With CType(oAi, clsAi)
+                With oAi
                     '64
                     Array.ConstrainedCopy(GetBytes(oAi(1).MsgArm, 64), 0, FileHex, i, 64)
                     i += 64
@@ -1970,7 +1970,7 @@ Public Class clsDataCfgV2_0_0
             '########################################################################
             For Each oAi In m_Ais
                 ' Two 64-byte normal texts per AI make one 128-byte write per AI.
-                With CType(oAi, clsAi)
+                With oAi
                     '64
                     Array.ConstrainedCopy(GetBytes(oAi(1).MsgNor, 64), 0, FileHex, i, 64)
                     i += 64
@@ -2004,7 +2004,7 @@ Public Class clsDataCfgV2_0_0
                 ' Each DI total record is 16 + 1 + 7 + 5 × 8 = 64 bytes. The records build up in
                 ' one buffer and are written once, 128 bytes, after the loop. Exactly two DIs fill
                 ' it; a third would run past byte 127 and end the save with False.
-                With CType(oData, clsDi)
+                With oData
                     Array.ConstrainedCopy(GetBytes(.TotalName, 16), 0, FileHex, i, 16)
                     i += 16
                     k += 16
@@ -2421,7 +2421,7 @@ Public Class clsDataCfgV2_0_0
                 'Ai & Alarm
                 xtw1.WriteStartElement("Ais")
                 For Each oAi As clsAi In cfg.Ais
-                    With CType(oAi, clsAi)
+                    With oAi
                         xtw1.WriteStartElement("Ai")
                         xtw1.WriteAttributeString(Nothing, "BaseName", Nothing, .BaseName)
                         AddXmlNode("Name", .Name)

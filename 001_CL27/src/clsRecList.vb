@@ -93,7 +93,7 @@ Public Class clsRecList
                 End If
             ElseIf Order >= 1 And Order <= 6 Then
                 ' For Saturday (6), the next value is 7, which no named day has.
-                If Value = StartDay Or Value = CType(StartDay, enmDay) + 1 Then
+                If Value = StartDay Or Value = StartDay + 1 Then
                     m_StopDay = Value
                 Else
                     MessageBox.Show("Error! Property StopDay : out of range.", "Error! - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Error)
