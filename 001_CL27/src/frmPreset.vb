@@ -32,8 +32,7 @@ Public Class frmPreset
     Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
         Dim formats As String() = New String() {"F0", "F1", "F2", "F3"}
         ' Uses btnRead rather than sender because Load passes the form as sender.
-        Dim btnButton As Button = DirectCast(btnRead, Button)
-        btnButton.Enabled = False
+        btnRead.Enabled = False
         Me.Cursor = Cursors.WaitCursor
         Dim tmpText As String
         Dim tmpValue As UInteger
@@ -52,9 +51,9 @@ Public Class frmPreset
         End Try
 
         Me.Cursor = Cursors.Default
-        btnButton.Enabled = True
-        btnButton.Select()
-        btnButton.Focus()
+        btnRead.Enabled = True
+        btnRead.Select()
+        btnRead.Focus()
     End Sub
 
     ''' <summary>
