@@ -362,8 +362,7 @@ Public Class Func
         Return bytData
     End Function
     Public Shared Function HexToInt(ByVal strIn As String) As Integer
-        Dim cIntData As Integer = CType("&H" & strIn, Integer)
-        Return cIntData
+        Return CType("&H" & strIn, Integer)
     End Function
     Public Shared Function UInt16ToHex(ByVal val As UInt16, ByVal numOfHex As Integer) As String
         Dim cStrHex As String = Convert.ToString(val, 16)
@@ -376,16 +375,12 @@ Public Class Func
     ''' characters, so Start 3 and Length 2 read characters 6 to 9.
     ''' </summary>
     Public Shared Function HexSubInt(ByVal strIn As String, ByVal start As Integer, ByVal length As Integer) As Integer
-        Dim cIntHex As Integer
         Dim hexValue As String = strIn.Substring(start * 2, length * 2)
-        cIntHex = CType("&H" & hexValue, Integer)
-        Return cIntHex
+        Return CType("&H" & hexValue, Integer)
     End Function
     Public Shared Function HexSubByte(ByVal strIn As String, ByVal start As Integer, ByVal length As Integer) As Byte
-        Dim bytHex As Byte
         Dim hexValue As String = strIn.Substring(start * 2, length * 2)
-        bytHex = CType("&H" & hexValue, Byte)
-        Return bytHex
+        Return CType("&H" & hexValue, Byte)
     End Function
     Public Shared Function HexToIP(ByVal strIn As String, ByVal start As Integer) As Byte()
         Dim bytData(3) As Byte
@@ -485,8 +480,7 @@ Public Class Func
         Dim bytData(6) As Byte
         Array.ConstrainedCopy(value, startIndex, bytData, 0, 7)
         ' The weekday byte is skipped because Date derives it from the other fields.
-        Dim dtmData As Date = New Date(2009 + bytData(0), bytData(1), bytData(2), bytData(4), bytData(5), bytData(6))
-        Return dtmData
+        Return New Date(2009 + bytData(0), bytData(1), bytData(2), bytData(4), bytData(5), bytData(6))
     End Function
     Public Shared Function ToUInt64(ByVal value() As Byte, ByVal startIndex As Integer) As UInt64
         Dim bytData(7) As Byte
@@ -567,8 +561,7 @@ Public Class Func
         Next
     End Function
     Public Shared Function HexSubSng(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As Single
-        Dim sngData As Single = HexToSng(Split(hexValue, Start, Length))
-        Return sngData
+        Return HexToSng(Split(hexValue, Start, Length))
     End Function
     Public Shared Function HexSubTimeSpanHMS(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As TimeSpan
         Dim strData As String = hexValue.Substring(Start * 2, Length * 2)
@@ -652,8 +645,7 @@ Public Class Func
     End Function
     Public Shared Function StrSngToHex(ByVal strSng As String) As String
         Dim cSngData As Single = Convert.ToSingle(strSng)
-        Dim cStrHex As String = SngToHex(cSngData)
-        Return cStrHex
+        Return SngToHex(cSngData)
     End Function
     ''' <summary>
     ''' Writes bytes from the most significant down, so 1.0 gives "3F800000", the form HexToSng

@@ -115,18 +115,13 @@ Public Class clsFunc
     '-----------------------------------------------------------------------------
     Private Shared Function Split(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As String
 
-        Dim str As String
-
         ' Converts byte offsets to character offsets.
-        str = hexValue.Substring(Start * 2, Length * 2)
-        Return str
+        Return hexValue.Substring(Start * 2, Length * 2)
 
     End Function
     Public Shared Function HexSubSng(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As Single
 
-        Dim f As Single
-        f = HexToSng(Split(hexValue, Start, Length))
-        Return f
+        Return HexToSng(Split(hexValue, Start, Length))
 
     End Function
 
