@@ -59,11 +59,11 @@ Partial Public Class frmMain
                 ' The text after the first "=" is passed unchanged as the product argument to
                 ' msiexec's /x switch.
                 Dim ar1 As String = item1.Split(New Char() {"="c})(1)
-                Dim SysFloder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
+                Dim SysFolder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
 
                 ' The full path to the Windows system folder is used so that msiexec.exe is not
                 ' looked up through the search path.
-                Dim si As New ProcessStartInfo(SysFloder & "\msiexec.exe", "/x " & ar1)
+                Dim si As New ProcessStartInfo(SysFolder & "\msiexec.exe", "/x " & ar1)
 
                 Diagnostics.Process.Start(si)
                 Me.Close()
