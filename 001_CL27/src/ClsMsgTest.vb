@@ -27,6 +27,7 @@ Public Class clsMsgTest
             ' Invoke runs the callback on the form's UI thread and waits for it.
             m_frmMain.Invoke(m_frmMain.threadRfhStepTest, m_inxStep)
             m_inxStep += 1
+            If m_inxStep > colTxtTest.Count Then m_inxStep = 1
         ElseIf StrPack.Contains("+CL27: END OF ") Then
             System.Console.WriteLine("Invoke!!! : " & StrPack)
             ' An end marker arriving early reports m_inxStep + 7, e.g. 10 when at step 3.
