@@ -138,37 +138,40 @@ Partial Public Class frmMain
             'Current Tree ssd
             Dim tn As System.Windows.Forms.TreeNode
             trvScd.BeginUpdate()
-            For Each d As clsDayList In dataCfg.DayLists
-                Dim tpImg As Integer
-                ' Image 1 marks an enabled entry and image 2 a disabled one, for both day and time
-                ' nodes.
-                If d.Enable = True Then
-                    tpImg = 1
-                Else
-                    tpImg = 2
-                End If
-                ' A node is found by key, so the tree must already hold a node keyed by the day's
-                ' BaseName with children keyed by day plus time BaseName. A missing key gives
-                ' Nothing, and the next line throws into the Catch.
-                tn = trvScd.Nodes.Item(d.BaseName)
-                tn.ImageIndex = tpImg
-                tn.SelectedImageIndex = tpImg
-
-                For Each t As clsTimeList In d.TimeLists
-                    If t.Enable = True Then
+            Try
+                For Each d As clsDayList In dataCfg.DayLists
+                    Dim tpImg As Integer
+                    ' Image 1 marks an enabled entry and image 2 a disabled one, for both day and time
+                    ' nodes.
+                    If d.Enable = True Then
                         tpImg = 1
                     Else
                         tpImg = 2
                     End If
-                    tn = trvScd.Nodes.Item(d.BaseName).Nodes.Item(d.BaseName & t.BaseName)
-                    ' The label reads as the name followed by the time of day, e.g. " : 08:30:00"
-                    ' after the name.
-                    tn.Text = (t.BaseName & " : " & t.Time.TimeOfDay.ToString)
+                    ' A node is found by key, so the tree must already hold a node keyed by the day's
+                    ' BaseName with children keyed by day plus time BaseName. A missing key gives
+                    ' Nothing, and the next line throws into the Catch once Finally ends the update.
+                    tn = trvScd.Nodes.Item(d.BaseName)
                     tn.ImageIndex = tpImg
                     tn.SelectedImageIndex = tpImg
+
+                    For Each t As clsTimeList In d.TimeLists
+                        If t.Enable = True Then
+                            tpImg = 1
+                        Else
+                            tpImg = 2
+                        End If
+                        tn = trvScd.Nodes.Item(d.BaseName).Nodes.Item(d.BaseName & t.BaseName)
+                        ' The label reads as the name followed by the time of day, e.g. " : 08:30:00"
+                        ' after the name.
+                        tn.Text = (t.BaseName & " : " & t.Time.TimeOfDay.ToString)
+                        tn.ImageIndex = tpImg
+                        tn.SelectedImageIndex = tpImg
+                    Next
                 Next
-            Next
-            trvScd.EndUpdate()
+            Finally
+                trvScd.EndUpdate()
+            End Try
 
             'tab Current Value
             For Each r As System.Windows.Forms.DataGridViewRow In dgvRecps.Rows
