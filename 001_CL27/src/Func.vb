@@ -117,7 +117,7 @@ Public Class Func
         ' Two's complement of the sum, cut to its low eight bits through the binary string. "0102"
         ' sums to 3, and -3 ends in 11111101, giving "FD".
         cSngHexToInt = (Not cSngTotalInt) + 1
-        Dim cStrBintemp1 As String = Convert.ToString(cSngHexToInt, 2)
+        Dim cStrBintemp1 As String = Convert.ToString(cSngHexToInt, 2).PadLeft(8, "0"c)
         cSngHexToInt = Convert.ToByte(cStrBintemp1.Substring(cStrBintemp1.Length - 8), 2)
         Return Convert.ToString(Hex(cSngHexToInt)).PadLeft(2, "0"c)
     End Function
@@ -197,7 +197,7 @@ Public Class Func
         Return uni.GetString(bytIn)
     End Function
     Public Shared Function DeCodePDU(ByVal PDU As String) As clsDataPDU
-        Dim bytLenMessage, bytLenTel As Byte
+        Dim bytLenMessage As Integer, bytLenTel As Byte
         Dim cSngIndexMessage As Integer
         Dim strMessage As String
         Dim cStrTelNumber As String = ""
@@ -536,7 +536,7 @@ Public Class Func
         Dim cIntIndexStr As Integer
         Dim cIntLenStr As Integer
         Dim cUshtChar As UInt16
-        Dim cStrData As String = ChrW(&H0)
+        Dim cStrData As String = ""
         cIntLenStr = strIn.Length
         For cIntIndexStr = 0 To cIntLenStr - 1 Step 2
             cUshtChar = Convert.ToUInt16(strIn.Substring(cIntIndexStr, 2), 16)
