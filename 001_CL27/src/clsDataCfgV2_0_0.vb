@@ -627,7 +627,7 @@ Public Class clsDataCfgV2_0_0
         Dim FileHex() As Byte
         Dim i As Integer
         Dim k As Integer
-        Dim sfsCfgHex As FileStream
+        Dim sfsCfgHex As FileStream = Nothing
 
         Try
             ' FileMode.Create empties an existing file first, so a save that fails part way leaves
@@ -2050,6 +2050,7 @@ Public Class clsDataCfgV2_0_0
             sfsCfgHex.Close()
             Return True
         Catch ex As Exception
+            If sfsCfgHex IsNot Nothing Then sfsCfgHex.Close()
             Return False
         End Try
         '###############################################################################################################
