@@ -42,8 +42,8 @@ Public Class clsFunc
         ' sum to 22, and -22 ends in 11101010, giving EA. Appending EA makes the byte sum 256.
         intCheckSumVal = (Not (intTotalVal)) + 1
         ' A negative Int32 produces 32 binary digits. A sum of 0, as with empty or all-zero input,
-        ' produces "0", and the Substring below then throws ArgumentOutOfRangeException.
-        strBinVal = Convert.ToString(intCheckSumVal, 2)
+        ' produces "0", which is padded to eight digits so the Substring below gives 00.
+        strBinVal = Convert.ToString(intCheckSumVal, 2).PadLeft(8, "0"c)
 
         intCheckSumVal = Convert.ToByte(strBinVal.Substring(strBinVal.Length - 8), 2)
 
