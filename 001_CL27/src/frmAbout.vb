@@ -85,6 +85,8 @@ Public Class frmAbout
 
         Catch ex As Exception
             Dim msg As String = ex.Message
+            MessageBox.Show(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
 
         End Try
         Try
