@@ -57,7 +57,7 @@ Public Class frmDataDwn
         Array.ConstrainedCopy(GetBytes(StartAddr), 0, par, 0, 4)
         Array.ConstrainedCopy(GetBytes(StopAddr), 0, par, 4, 4)
 
-        Dim result As String = ""
+        Dim result As String = Nothing
         Dim Cmd As Byte() = frmMain.SendCommand(frmMain.enmPID.DataDownLoad, 0, par, 10000, 1, "")
         If Cmd Is Nothing Then Return result
         If Cmd(0) = frmMain.enmPID.NACK Then
@@ -72,7 +72,7 @@ Public Class frmDataDwn
             Dim str As String = ""
             StpPattern = "EOF" & vbCrLf
             Try
-                ' Nothing here appends as an empty string in DownLoad.
+                ' Nothing here makes DownLoad stop without saving.
                 If TimeOut = 0 Then Return Nothing
                 'Timeout ckeck
                 frmMain.tmrTmOut.Interval = TimeOut
@@ -97,15 +97,15 @@ Public Class frmDataDwn
                     Application.DoEvents()
                 End While
                 frmMain.tmrTmOut.Enabled = False
-                Return ""
+                Return Nothing
 
             Catch ex As Exception When Err.Number = 57
                 'Port was closed or disconnected
                 frmMain.ShowTssl("Status Connection : Fail. Please Close Port and Open Port Again. Then Try Again.")
-                Return ""
+                Return Nothing
             Catch ex As Exception
                 frmMain.ShowTssl("Error! SendCommand : " & ex.Message)
-                Return ""
+                Return Nothing
             Finally
                 frmMain.tmrTmOut.Enabled = False
             End Try
@@ -137,20 +137,24 @@ Public Class frmDataDwn
         Dim StrWriter As StreamWriter
 
         ' progress bar
-        Dim curStopOffset As UInt32 = 0
         pgb1.Value = 0
         pgb1.Maximum = mStopOfs
         lbl1.Text = cal(TempOfs, mStopOfs).ToString & "%"
 
         TempOfs = mStartOfs
-        ' Records are requested in chunks of at most 200, e.g. 450 gives 200, 200, 50.
-        While curStopOffset < mStopOfs
-            subtotal = mStopOfs - curStopOffset
+        ' Records are requested in chunks of at most 200, e.g. 450 gives 200, 200, 50. DownLoadFile's
+        ' stop offset is the chunk's last record, so each chunk ends one before the next begins.
+        While TempOfs < mStopOfs
+            subtotal = mStopOfs - TempOfs
             If subtotal > 200 Then
                 subtotal = 200
             End If
-            result &= DownLoadFile(TempOfs, subtotal, mRearRecInx, mMaxRec)
-            curStopOffset += subtotal
+            Dim chunk As String = DownLoadFile(TempOfs, TempOfs + subtotal - 1, mRearRecInx, mMaxRec)
+            If chunk Is Nothing Then
+                MessageBox.Show("Not Successfully.", "Save Data - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return False
+            End If
+            result &= chunk
             TempOfs += subtotal
             pgb1.Value = TempOfs
             lbl1.Text = cal(TempOfs, mStopOfs).ToString & "%"
@@ -164,10 +168,11 @@ Public Class frmDataDwn
 
         Catch ex As Exception
             MessageBox.Show("Not Successfully.", "Save Data - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return False
         Finally
             StrWriter.Close()
         End Try
-        ' Returns True even when saving failed.
+        ' Returns True when saving succeeded.
         Return True
     End Function
 
