@@ -340,7 +340,7 @@ EndFunction:
             'Inner
             strTemp = ReadTag(xmlDoc, "ZALDEDOR", "Common", "Inner")
             If strTemp = "" Then Inner = False
-            strTemp = strTemp.ToUpper()
+            If strTemp IsNot Nothing Then strTemp = strTemp.ToUpper()
             ' Inner is True only for "ON" in any letter case; any other value, including empty,
             ' gives False.
             If strTemp = "ON" Then
