@@ -97,18 +97,18 @@ Partial Public Class frmMain
                     txtStateUp.Text &= strSV
                     txtStateUp.SelectionStart = Len(txtStateUp.Text)
                     txtStateUp.ScrollToCaret()
-                    ' Markers are matched within each chunk as it is read, not on the whole text
-                    ' shown. Whichever of UPLOADING or SCRIPT ERROR is seen last before END OF
+                    ' Markers are matched on the whole text shown, so a marker split across
+                    ' reads is still found. Whichever of UPLOADING or SCRIPT ERROR appears last
                     ' decides the reported result.
-                    If strSV.Contains("+HTTP: UPLOADING ") Then
+                    If txtStateUp.Text.LastIndexOf("+HTTP: UPLOADING ") > txtStateUp.Text.LastIndexOf("+HTTP: SCRIPT ERROR") Then
                         fAcceptReply = True
-                    ElseIf strSV.Contains("+HTTP: SCRIPT ERROR") Then
+                    Else
                         fAcceptReply = False
                     End If
-                    If strSV.Contains("+CL27: MODULE IS UPLOADING,") Then
+                    If txtStateUp.Text.Contains("+CL27: MODULE IS UPLOADING,") Then
                         MessageBox.Show("Module is uploading,Please try again later.", "Upload Data - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Exit Do
-                    ElseIf strSV.Contains("+CL27: END OF ") Then
+                    ElseIf txtStateUp.Text.Contains("+CL27: END OF ") Then
                         If fAcceptReply Then
                             MessageBox.Show("Upload data is OK!", "Upload Data - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Else
@@ -137,9 +137,15 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SerialPort1_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
+        ' DataReceived runs off the UI thread, so the handler re-enters itself on the UI thread
+        ' through Invoke, which blocks the port thread until it returns. The buffer is then only
+        ' parsed on the UI thread, as in the timer tick.
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.IO.Ports.SerialDataReceivedEventHandler(AddressOf SerialPort1_DataReceived), New Object() {sender, e})
+            Exit Sub
+        End If
         msgTest1.strInBuff = SerialPort1.ReadExisting
-        ' DataReceived runs off the UI thread, so text reaches the form through Invoke. Invoke
-        ' blocks this thread until ShowMessage returns.
+        If threadSafeDelegate Is Nothing Then Exit Sub
         Me.Invoke(threadSafeDelegate, New Object() {msgTest1.strInBuff})
         ' Takes the first complete line that starts at "+" and ends before CRLF. For strIn
         ' "xx+ABC" & vbCrLf, intStart is 2 and intStop is 6, so the line is "+ABC" and the second
@@ -438,7 +444,7 @@ Partial Public Class frmMain
             SerialPort1.Write(strOut & Chr(13))
             '----Display Text in Tool Strip Bar
             If strOut.Length > 100 Then
-                strContent = strOut.Substring(1, 100)
+                strContent = strOut.Substring(0, 100)
             Else
                 strContent = strOut
             End If
