@@ -265,7 +265,11 @@ Partial Public Class frmMain
         ' This is the same &H45 item whose pointers btnLogging_Click reads, written here to clear
         ' the log.
         cmdData = GetDataWrite(&H45)
-        SendCommand(enmPID.Write, &H45, cmdData, 10000, 1, "")
+        Dim bytRsp() As Byte = SendCommand(enmPID.Write, &H45, cmdData, 10000, 1, "")
+        If bytRsp Is Nothing OrElse bytRsp(0) = enmPID.No_Ack Then
+            MessageBox.Show("Can not clear log file.", "Clear Log - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
         txtLogging.Text = ""
         ShowTssl("Clear Succeed.")
     End Sub
@@ -708,6 +712,7 @@ Partial Public Class frmMain
                         DisplayConON(False)
                         MessageBox.Show("Can't Open Port. Please Check Connection Cable.", "Error! Open Port - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         ShowTssl("Can't Open Port.")
+                        Return
                     End Try
                 End Try
                 '=======================
