@@ -583,6 +583,10 @@ Partial Public Class frmMain
         GoTo SendCommandREG_Exit
       End If
 
+      If intTmOut = 0 Then
+        Return ""
+      End If
+
       ' Drops the trailing CR.
       strData = strData.Substring(0, strData.Length - 1)
 
@@ -655,7 +659,7 @@ SendCommandREG_Exit:
       Me.SerialPort1.Write(strOut + strChar)
 
       If strOut.Length > 100 Then
-        strRecieves = strOut.Substring(1, 100)
+        strRecieves = strOut.Substring(0, 100)
       Else
         strRecieves = strOut
       End If
@@ -686,7 +690,7 @@ SendCommandREG_Exit:
 
         ' The reply must end with CRLF, but only the final character is removed, so the returned
         ' text still ends with CR.
-        If strRecieves.EndsWith(vbCrLf) Then
+        If strData.EndsWith(vbCrLf) Then
           Exit Do
         End If
 
@@ -701,7 +705,9 @@ SendCommandREG_Exit:
         GoTo SendCommandWS_Exit
       End If
 
-      strData = strData.Substring(0, strData.Length - 1)
+      If strData.Length > 0 Then
+        strData = strData.Substring(0, strData.Length - 1)
+      End If
 
       If strData.Length < 100 Then
         Me.ToolStripStatusLabel3.Text += "Recieve(" + strData + ") "
