@@ -348,6 +348,7 @@ Partial Public Class frmMain
                 Return ""
             End Try
             If key1 Is Nothing Then
+                key.Close()
                 Return ""
             End If
             ' SERIALCOMM lists only serial devices present now. Matching against it keeps
@@ -364,9 +365,11 @@ Partial Public Class frmMain
                 ' A failure for one instance, such as a missing "Device Parameters" key or
                 ' PortName value, only skips that instance.
                 Try
-                    portSelect = key.OpenSubKey(itm)
-                    portSelect = portSelect.OpenSubKey("Device Parameters")
+                    portSelect1 = key.OpenSubKey(itm)
+                    portSelect = portSelect1.OpenSubKey("Device Parameters")
+                    portSelect1.Close()
                     strFriendName = portSelect.GetValue("PortName").ToString()
+                    portSelect.Close()
                     For Each itm2 As String In colPortUsed
                         If strFriendName = key1.GetValue(itm2).ToString() Then
                             frmSelectUSBx.colUsbAvailable.Add(itm, Nothing, Nothing, Nothing)
@@ -381,9 +384,11 @@ Partial Public Class frmMain
                 strPortNm = "Module can't available"
             ElseIf frmSelectUSBx.colUsbAvailable.Count = 1 Then
                 ' Collection indexes start at 1, so this is the only entry.
-                portSelect = key.OpenSubKey(frmSelectUSBx.colUsbAvailable(1))
-                portSelect = portSelect.OpenSubKey("Device Parameters")
+                portSelect1 = key.OpenSubKey(frmSelectUSBx.colUsbAvailable(1))
+                portSelect = portSelect1.OpenSubKey("Device Parameters")
+                portSelect1.Close()
                 strFriendName = portSelect.GetValue("PortName").ToString()
+                portSelect.Close()
                 strPortNm = strFriendName
             Else
                 If frmSelectUSBx.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -393,6 +398,8 @@ Partial Public Class frmMain
                 End If
                 frmSelectUSBx.Close()
             End If
+            key1.Close()
+            key.Close()
             Return strPortNm
         Catch ex As Exception
             ShowTssl("Error can't scan CommPort : " & ex.Message)
@@ -448,6 +455,7 @@ Partial Public Class frmMain
                         Exit For
                     End If
                 Next
+                If intRet = True Then Return True
             End If
             ' Reached on every path that did not return True, so the port is closed and a later
             ' Connect can open it again.
@@ -474,7 +482,7 @@ Partial Public Class frmMain
             SerialPort1.Write(strOut & strSendEnd)
             ' Only the status text is shortened. The full command has already been written.
             If strOut.Length > 100 Then
-                strSingle = strOut.Substring(1, 100)
+                strSingle = strOut.Substring(0, 100)
             Else
                 strSingle = strOut
             End If
@@ -531,7 +539,7 @@ Partial Public Class frmMain
                 strSingle = SerialPort1.ReadExisting
                 SerialPort1.Write(atdtel & strSendEnd)
                 If atdtel.Length > 100 Then
-                    strSingle = atdtel.Substring(1, 100)
+                    strSingle = atdtel.Substring(0, 100)
                 Else
                     strSingle = atdtel
                 End If
@@ -582,11 +590,11 @@ Partial Public Class frmMain
         End If
     End Function
     ''' <summary>
-    ''' The End statement stops the program at once, so FormClosing and its SaveInitialFile do not
-    ''' run on this path.
+    ''' Closing the form runs FormClosing, so the port is closed and SaveInitialFile runs on this
+    ''' path.
     ''' </summary>
     Private Sub tsmiExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExit.Click
-        End
+        Me.Close()
     End Sub
     Private Sub tmrDelayConnect_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrDelayConnect.Tick
         ' Setting Tag ends the wait loop in Delay. Disabling the timer keeps it from firing again.
