@@ -40,10 +40,11 @@ Public Class frmPreset
         ' below.
         Try
             tmpText = frmMain.SendCommandREG("R", "01280004", 1, -1)
-            ' An empty reply keeps the earlier tmpValue, so total 1 shows zero and total 2 repeats
-            ' total 1.
+            ' An empty reply keeps the earlier tmpValue, so total 1 shows zero and total 2 shows
+            ' zero as well.
             If tmpText <> "" Then tmpValue = clsFunc.HexSubUInt(tmpText, 0, 4)
             txtTotal1.Text = tmpValue.ToString(formats(0))
+            tmpValue = 0
             tmpText = frmMain.SendCommandREG("R", "012C0004", 1, -1)
             If tmpText <> "" Then tmpValue = clsFunc.HexSubUInt(tmpText, 0, 4)
             txtTotal2.Text = tmpValue.ToString(formats(0))
@@ -69,9 +70,8 @@ Public Class frmPreset
         Dim texts As String
         Dim tmpText As String
         If txtTotal1.ReadOnly = False Then
-            If IsNumeric(txtTotal1.Text) Then
-                ' CUInt accepts 0 to 4294967295 and rounds fractions to even, so 12.5 writes 12.
-                nvalue = CUInt(txtTotal1.Text)
+            ' CUInt accepts 0 to 4294967295 and rounds fractions to even, so 12.5 writes 12.
+            If TryToUInt(txtTotal1.Text, nvalue) Then
                 texts = clsFunc.UIntToHex(nvalue, 8)
                 ' The write address differs from the read address only in its first digit.
                 tmpText = frmMain.SendCommandREG("W", "81280004" & texts, 1, -1)
@@ -86,8 +86,7 @@ Public Class frmPreset
             End If
         End If
         If txtTotal2.ReadOnly = False Then
-            If IsNumeric(txtTotal2.Text) Then
-                nvalue = CUInt(txtTotal2.Text)
+            If TryToUInt(txtTotal2.Text, nvalue) Then
                 texts = clsFunc.UIntToHex(nvalue, 8)
                 tmpText = frmMain.SendCommandREG("W", "812C0004" & texts, 1, -1)
                 If tmpText.Contains("OK") Then frmMain.ShowTssl("Write Succeed.")
@@ -101,5 +100,15 @@ Public Class frmPreset
         btnButton.Select()
         btnButton.Focus()
     End Sub
+
+    Private Function TryToUInt(ByVal s As String, ByRef v As UInteger) As Boolean
+        If Not IsNumeric(s) Then Return False
+        Try
+            v = CUInt(s)
+            Return True
+        Catch ex As OverflowException
+            Return False
+        End Try
+    End Function
 
 End Class
