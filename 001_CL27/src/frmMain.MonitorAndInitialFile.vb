@@ -59,6 +59,7 @@ Partial Public Class frmMain
                             DisplayConON(False)
                             MessageBox.Show("Can't Open Port. Please Check Connection Cable.", "Error! Open Port - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             ShowTssl("Can't Open Port.")
+                            Exit Sub
                         End Try
                     End Try
 

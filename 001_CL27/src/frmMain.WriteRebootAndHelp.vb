@@ -179,7 +179,7 @@ Partial Public Class frmMain
 
                 Try
                     ' Open is tried twice. If both attempts fail, the connection display is
-                    ' switched off and the success message below is still shown.
+                    ' switched off and the sub ends without the success message below.
                     SerialPort1.Open()
                 Catch ex As Exception
                     Try
@@ -188,6 +188,7 @@ Partial Public Class frmMain
                         DisplayConON(False)
                         MessageBox.Show("Can't Open Port. Please Check Connection Cable.", "Error! Open Port" & " - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         ShowTssl("Can't Open Port.")
+                        Exit Sub
                     End Try
                 End Try
 
@@ -527,6 +528,7 @@ Refresh:
                     DisplayConON(False)
                     MessageBox.Show("Can't Open Port. Please Check Connection Cable.", "Error! Open Port" & " - " & ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     ShowTssl("Can't Open Port.")
+                    Exit Sub
                 End Try
             End Try
 
