@@ -243,10 +243,8 @@ EndFunction:
     Public Function ReceiveDataShowDlg(ByVal fileName As String, ByVal startOffSet As UInt32, ByVal stopOffset As UInt32, ByVal RearRecInx As UInt32, ByVal maxRec As UInt32, Optional ByVal TimeOut As Integer = 3000) As Boolean
         Dim frmDataDwn As New frmDataDwn(startOffSet, stopOffset, RearRecInx, maxRec)
         frmDataDwn.Show()
-        frmDataDwn.DownLoad(fileName)
+        ReceiveDataShowDlg = frmDataDwn.DownLoad(fileName)
         frmDataDwn.Close()
-        ' Returns True however the download went.
-        Return True
     End Function
 
 #Region "Menu Function"
