@@ -225,7 +225,9 @@ Public Class ConfigFileTests
 
     <Fact>
     Public Sub FileExitEndsTheProgram()
-        ' End stops the whole process, so the program runs on its own here and is driven by keys.
+        ' Exit ends the whole program, so it runs on its own here and is driven by keys.
+        Dim initial As String = Path.Combine(frmMain.GetAppPath(), "Initial.xml")
+        IO.File.Delete(initial)
         Dim title As String = "search --onlyvisible --name ""Zaldedor CL27 Utility"""
         Dim others() As String = Xdotool(title).Split(CChar(vbLf))
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(frmMain.GetAppPath(), "CL27.exe") & """")
@@ -249,8 +251,10 @@ Public Class ConfigFileTests
                 Xdotool("key x")
                 Assert.True(p.WaitForExit(20000))
                 Assert.Equal(0, p.ExitCode)
+                Assert.True(IO.File.Exists(initial), "Exit did not save Initial.xml.")
             Finally
                 If Not p.HasExited Then p.Kill()
+                IO.File.Delete(initial)
             End Try
         End Using
     End Sub

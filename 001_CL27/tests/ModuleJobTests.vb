@@ -178,15 +178,19 @@ Public Class ModuleJobTests
     Public Sub PresetWritesATotalThatReadsBack()
         ModuleStub.Connected(Sub(frm)
                       Dim question As List(Of String) = Nothing
+                      Dim refused As List(Of String) = Nothing
                       Dim total As String = Nothing
                       Dialogs.During(Sub() ModuleStub.Press(frm, "tbpMonitor", "btnPreTot"),
                                      CType(Sub(f As Form)
+                                               Ctl(Of TextBox)(f, "txtTotal1").Text = "-1"
+                                               refused = Dialogs.During(Sub() App.Click(f, "btnWrite"), DialogResult.Yes)
                                                Ctl(Of TextBox)(f, "txtTotal1").Text = "5000"
                                                question = Dialogs.During(Sub() App.Click(f, "btnWrite"), DialogResult.Yes)
                                                App.Click(f, "btnRead")
                                                total = Ctl(Of TextBox)(f, "txtTotal1").Text
                                                f.Close()
                                            End Sub, Action(Of Form)))
+                      Assert.Equal({"Are you sure to preset these values?", "Some characters in field of Total Input 1 are not number."}, refused)
                       Assert.Equal({"Are you sure to preset these values?"}, question)
                       ' The counter keeps counting pulses after the preset.
                       Assert.InRange(CInt(total), 5000, 5002)
