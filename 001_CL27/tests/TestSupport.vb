@@ -128,7 +128,8 @@ Public NotInheritable Class Dialogs
             tmr.Interval = 100
             AddHandler tmr.Tick, Sub()
                                      Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not handled.Contains(x))
-                                     If f Is Nothing Then Return
+                                     ' A dialog still in its Load (Mono's is_loaded) is answered once Load is done.
+                                     If f Is Nothing OrElse Not CBool(App.Member(f, "is_loaded")) Then Return
                                      handled.Add(f)
                                      Dim isBox As Boolean = f.GetType().Name = "MessageBoxForm"
                                      If f.GetType().Name <> "DialogForm" Then seen.Add(If(isBox, CStr(App.Member(f, "msgbox_text")), f.Text))
