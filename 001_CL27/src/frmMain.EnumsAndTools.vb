@@ -354,9 +354,8 @@ Partial Public Class frmMain
         End Select
 
         For index = 0 To 3
-            ' Unit addresses use base &H210 with the same &H40 stride, outside the &H82xx range
-            ' used above.
-            strAddress = IntToHex(&H210 + index * &H40, 4)
+            ' Each channel's 12-byte unit block ends just below its type byte (&H8210 against &H821D).
+            strAddress = IntToHex(&H8210 + index * &H40, 4)
             strValue = SendCommandREG("W", strAddress & "000C" & strType, 1, -1)
             If strValue.Contains("OK") Then
                 ShowTssl("Write Succeed.")

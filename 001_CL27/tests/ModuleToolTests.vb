@@ -120,6 +120,8 @@ Public Class ModuleToolTests
                           Assert.Equal("566F6C74" & New String("0"c, 16), regs.Substring(0, 24))
                           Assert.Equal("2B", regs.Substring(26, 2))
                           Assert.Equal("40A000000000000040A0000000000000", regs.Substring(32))
+                          ' The unit is written, like the type and scale, with the write bit (bit 15) set.
+                          Assert.Contains("#01WREG82D0000C566F6C74", ModuleStub.Log)
                       End Sub)
         Finally
             File.Delete(initial)
